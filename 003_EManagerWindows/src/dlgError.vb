@@ -1,0 +1,9 @@
+''' <summary>
+''' Only builds the designer layout and adds no behaviour of its own.
+''' </summary>
+Public Class dlgError
+
+    Public Sub New()
+        InitializeComponent()
+    End Sub
+End Class

@@ -1,0 +1,131 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class dlgProjectList
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(dlgProjectList))
+        Me.BarManager1 = New DevExpress.XtraBars.BarManager(Me.components)
+        Me.Bar2 = New DevExpress.XtraBars.Bar
+        Me.itmSelect = New DevExpress.XtraBars.BarButtonItem
+        Me.itmSave = New DevExpress.XtraBars.BarButtonItem
+        Me.itmDelete = New DevExpress.XtraBars.BarButtonItem
+        Me.itmClose = New DevExpress.XtraBars.BarButtonItem
+        Me.barDockControlTop = New DevExpress.XtraBars.BarDockControl
+        Me.barDockControlBottom = New DevExpress.XtraBars.BarDockControl
+        Me.barDockControlLeft = New DevExpress.XtraBars.BarDockControl
+        Me.barDockControlRight = New DevExpress.XtraBars.BarDockControl
+        Me.UiProjects1 = New EManager.Windows.UiProjects
+        CType(Me.BarManager1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'BarManager1
+        '
+        Me.BarManager1.Bars.AddRange(New DevExpress.XtraBars.Bar() {Me.Bar2})
+        Me.BarManager1.DockControls.Add(Me.barDockControlTop)
+        Me.BarManager1.DockControls.Add(Me.barDockControlBottom)
+        Me.BarManager1.DockControls.Add(Me.barDockControlLeft)
+        Me.BarManager1.DockControls.Add(Me.barDockControlRight)
+        Me.BarManager1.Form = Me
+        Me.BarManager1.Items.AddRange(New DevExpress.XtraBars.BarItem() {Me.itmSelect, Me.itmDelete, Me.itmClose, Me.itmSave})
+        Me.BarManager1.MainMenu = Me.Bar2
+        Me.BarManager1.MaxItemId = 4
+        '
+        'Bar2
+        '
+        Me.Bar2.BarName = "Custom 3"
+        Me.Bar2.DockCol = 0
+        Me.Bar2.DockRow = 0
+        Me.Bar2.DockStyle = DevExpress.XtraBars.BarDockStyle.Top
+        Me.Bar2.LinksPersistInfo.AddRange(New DevExpress.XtraBars.LinkPersistInfo() {New DevExpress.XtraBars.LinkPersistInfo(Me.itmSelect), New DevExpress.XtraBars.LinkPersistInfo(Me.itmSave), New DevExpress.XtraBars.LinkPersistInfo(Me.itmDelete), New DevExpress.XtraBars.LinkPersistInfo(Me.itmClose)})
+        Me.Bar2.OptionsBar.AllowQuickCustomization = False
+        Me.Bar2.OptionsBar.MultiLine = True
+        Me.Bar2.OptionsBar.UseWholeRow = True
+        Me.Bar2.Text = "Custom 3"
+        '
+        'itmSelect
+        '
+        Me.itmSelect.Caption = "&Select"
+        Me.itmSelect.Glyph = Global.EManager.Windows.My.Resources.Resources.New16
+        Me.itmSelect.Id = 0
+        Me.itmSelect.Name = "itmSelect"
+        Me.itmSelect.PaintStyle = DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph
+        '
+        'itmSave
+        '
+        Me.itmSave.Caption = "&Save"
+        Me.itmSave.Glyph = Global.EManager.Windows.My.Resources.Resources.Save16
+        Me.itmSave.Id = 3
+        Me.itmSave.Name = "itmSave"
+        Me.itmSave.PaintStyle = DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph
+        '
+        'itmDelete
+        '
+        Me.itmDelete.Caption = "&Delete"
+        Me.itmDelete.Glyph = Global.EManager.Windows.My.Resources.Resources.Delete16
+        Me.itmDelete.Id = 1
+        Me.itmDelete.Name = "itmDelete"
+        Me.itmDelete.PaintStyle = DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph
+        '
+        'itmClose
+        '
+        Me.itmClose.Caption = "&Close"
+        Me.itmClose.Glyph = Global.EManager.Windows.My.Resources.Resources.Close16
+        Me.itmClose.Id = 2
+        Me.itmClose.Name = "itmClose"
+        Me.itmClose.PaintStyle = DevExpress.XtraBars.BarItemPaintStyle.CaptionGlyph
+        '
+        'UiProjects1
+        '
+        Me.UiProjects1.Location = New System.Drawing.Point(31, 54)
+        Me.UiProjects1.Name = "UiProjects1"
+        Me.UiProjects1.Size = New System.Drawing.Size(529, 323)
+        Me.UiProjects1.TabIndex = 4
+        '
+        'dlgProjectList
+        '
+        Me.ClientSize = New System.Drawing.Size(614, 400)
+        Me.Controls.Add(Me.UiProjects1)
+        Me.Controls.Add(Me.barDockControlLeft)
+        Me.Controls.Add(Me.barDockControlRight)
+        Me.Controls.Add(Me.barDockControlBottom)
+        Me.Controls.Add(Me.barDockControlTop)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.SizableToolWindow
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.LookAndFeel.SkinName = "Blue"
+        Me.Name = "dlgProjectList"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Projects"
+        CType(Me.BarManager1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents BarManager1 As DevExpress.XtraBars.BarManager
+    Friend WithEvents Bar2 As DevExpress.XtraBars.Bar
+    Friend WithEvents itmSelect As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents itmDelete As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents itmClose As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents barDockControlTop As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlBottom As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlLeft As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlRight As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents itmSave As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents UiProjects1 As EManager.Windows.UiProjects
+End Class
