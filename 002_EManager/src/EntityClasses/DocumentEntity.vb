@@ -554,6 +554,8 @@ Namespace EntityClasses
 			' This is local time from DateTime.Now, not UTC. The column is nullable, but a new
 			' entity always starts with a value.
 			Me.Createddate = DateTime.Now
+			' DISCRIMATOR is NOT NULL: a plain document is of type Document; subtypes set their own.
+			Me.Discrimator = DocumentTypes.Document
 			Me.OnInitialized()
 		End Sub
 

@@ -180,6 +180,9 @@ Namespace EntityClasses
 			' Only new, empty entities get a fresh GUID string as Id. Fetched entities keep their
 			' stored key.
 			Id = Guid.NewGuid().ToString()
+			' The own table's key is the document's Id; resold content is of type Purchased.
+			Contentid = Id
+			Discrimator = DocumentTypes.Purchased
 		End Sub
 
 		Protected Overrides Function CreateFields() As IEntityFields

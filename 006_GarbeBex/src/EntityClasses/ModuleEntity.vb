@@ -96,7 +96,7 @@ Namespace EntityClasses
 		End Function
 
 		''' <summary>
-		''' Reverse of GetModuleName for the keys listed here. Any unmatched string, including
+		''' Reverse of GetModuleName. Any unmatched string, including
 		''' Nothing, returns the enum default 0 (PrivaRo), so a PrivaRo result does not prove the
 		''' input was its key.
 		''' </summary>
@@ -114,6 +114,10 @@ Namespace EntityClasses
 					Return ModuleTypes.TigerRetailWebsite
 				Case "ActivationMWholesalingWebsite"
 					Return ModuleTypes.TigerWholesalingWebsite
+				Case "ActivationMTigerWholesaler"
+					Return ModuleTypes.TigerWholesaler
+				Case "ActivationMTigerSubTo"
+					Return ModuleTypes.TigerSubTo
 				Case "ActivationMTigerForeclosures"
 					Return ModuleTypes.TigerForeclosures
 				Case "ActivationMEContent"
