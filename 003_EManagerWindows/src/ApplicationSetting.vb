@@ -20,6 +20,30 @@ Public Class ApplicationSetting
         Return AppDomain.CurrentDomain.BaseDirectory
     End Function
 
+    ''' <summary>
+    ''' Set by the program's start before the main window loads; windows take them up when they load.
+    ''' Nothing keeps the designer's icon.
+    ''' </summary>
+    Public Shared RibbonIcon As Image
+    Public Shared SoftwareIcon As Icon
+
+    ''' <summary>
+    ''' The help file the designers' HelpProvider names, in the program's folder.
+    ''' </summary>
+    Public Shared Function GetHelpFile() As String
+        Return StartPath() & "Tiger_EContent_Manager.chm"
+    End Function
+
+    ''' <summary>
+    ''' The data folder from the appSettings key "DataDirectory"; a relative one is taken under the
+    ''' program's folder. Without the key the given default stands.
+    ''' </summary>
+    Public Shared Function DataDirectory(ByVal DefaultPath As String) As String
+        Dim Setting As String = System.Configuration.ConfigurationManager.AppSettings("DataDirectory")
+        If String.IsNullOrEmpty(Setting) Then Return DefaultPath
+        Return IO.Path.GetFullPath(IO.Path.Combine(StartPath(), Setting))
+    End Function
+
     Private Sub StopProgress()
         Me.Progress.Close()
     End Sub

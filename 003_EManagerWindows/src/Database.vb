@@ -19,12 +19,12 @@ Public Class Database
         DatabaseNotFound = 4
     End Enum
 
-    Public Shared DirectoryPath As String = "C:\Program Files\Common Files\SolneNix"
+    Public Shared DirectoryPath As String = ApplicationSetting.DataDirectory("C:\Program Files\Common Files\SolneNix")
     ''' <summary>
     ''' DataPath is built once from DirectoryPath when the type initialises, so assigning
     ''' DirectoryPath later does not move DataPath.
     ''' </summary>
-    Public Shared DataPath As String = DirectoryPath + "\ETIGERCONTENT.EZC"
+    Public Shared DataPath As String = IO.Path.Combine(DirectoryPath, "ETIGERCONTENT.EZC")
     ''' <summary>
     ''' Shared by all instances, and each constructor rewrites the same settings, so GetConnection
     ''' lacks these values until at least one Database has been constructed.
@@ -184,16 +184,16 @@ Public Class Database
     ''' parse or execution error is shown and returned as False, not thrown.
     ''' </summary>
     Private Function RunScript(ByVal SQL As TextReader) As Boolean
-        Dim Sqlfile As New FbScript(SQL)
-        Dim sql2 As String
+        Dim Sqlfile As New FbScript(SQL.ReadToEnd())
+        Dim sql2 As FbStatement
         Try
             Sqlfile.Parse()
             Using conn As New FbConnection(sqlCon.ToString)
                 Dim sqlex As New FbBatchExecution(conn)
                 For Each sql2 In Sqlfile.Results
-                    sqlex.SqlStatements.Add(sql2)
+                    sqlex.Statements.Add(sql2)
                 Next
-                sqlex.Execute()
+                sqlex.Execute(True)
             End Using
             Return True
         Catch ex As Exception

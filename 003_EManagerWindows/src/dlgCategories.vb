@@ -18,7 +18,7 @@ Public Class dlgCategories
     ''' A selection in the editor saves all edits and accepts the dialog.
     ''' </summary>
     Private Sub UiCategories1_Category_Selected(ByRef category As EntityClasses.CategoryEntity) Handles UiCategories1.Category_Selected
-        Type = Type
+        Type = category
         CategorySelected()
     End Sub
     Private Sub itmClose_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmClose.ItemClick

@@ -14,6 +14,7 @@ Public Class dlgDocumentName
     Public Sub New(ByRef Document As DocumentEntity)
         InitializeComponent()
         doc = Document
+        SetFields()
     End Sub
 
     Private Sub SetFields()

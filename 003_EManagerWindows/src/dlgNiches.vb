@@ -17,7 +17,7 @@ Public Class dlgNiches
     End Property
 
     Private Sub UiNiches1_Niche_Selected(ByVal Niche As EntityClasses.NicheEntity) Handles UiNiches1.Niche_Selected
-        Me.Type = Type
+        Me.Type = Niche
         NicheSelected()
     End Sub
 

@@ -730,12 +730,12 @@ Public Class frmDocument
     End Sub
 
     ''' <summary>
-    ''' The spell checker works on the RTF text of the document, not on the control itself. Carriage
-    ''' returns are removed first, so the positions the checker reports refer to this string.
+    ''' The spell checker works on the plain text of the document, not on the control itself. Carriage
+    ''' returns are removed first, so the positions the checker reports refer to the editor's text.
     ''' </summary>
     Private Sub itmSpellCheck_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmSpellCheck.ItemClick
         Dim strTemp As String = ""
-        TextControl.Save(strTemp, StringStreamType.RichTextFormat)
+        TextControl.Save(strTemp, StringStreamType.PlainText)
         strTemp = strTemp.Replace(vbCr, "")
         SpellCheck.CheckString(strTemp, BadWordDialogEnum.FindReplaceDialog)
     End Sub

@@ -12,6 +12,338 @@ Partial Public Class frmEContentMain
     Private WithEvents uiProjects As uiProjectTimeline
     Private WithEvents uiContent As uiPurchasedContent
 
+#Region "Start and Pages"
+
+    ''' <summary>
+    ''' Creates the data fields, the progress dialog, the workers and the views, connects the data
+    ''' layer before anything is fetched, fills the skin gallery and opens on the Home page.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+        Data = New Database
+        Ebooks = New DocumentCollection
+        Articles = New DocumentCollection
+        Contacts = New ContactCollection
+        Projects = New ProjectoutsourceCollection
+        Reminders = New ReminderCollection
+        Content = New ResellercontentCollection
+        Progress = New dlgProgress
+        LoadEbookWorker = New BackgroundWorker
+        LoadArticleWorker = New BackgroundWorker
+        LoadContentWorker = New BackgroundWorker
+        uiHome = New uiHomePage
+        uiEbooks = New uiDocumentList
+        uiArticles = New uiDocumentList
+        uiContacts = New Global.EManager.Windows.uiContacts
+        uiSchedule = New uiReminders
+        uiProjects = New uiProjectTimeline
+        uiContent = New uiPurchasedContent
+        ' LLBLGen self-servicing reads this global connection string on every fetch and save.
+        EManager.HelperClasses.DbUtils.ActualConnectionString = Me.Data.GetConnection
+        InitSkinGallery()
+        Me.RibbonControl.SelectedPage = Me.RibbonControl.Pages.Item(0)
+    End Sub
+
+    ''' <summary>
+    ''' Sets up the database (a failure closes the window), applies the stored skin and places the
+    ''' views, all filling the client panel; a page brings its view to the front.
+    ''' </summary>
+    Private Sub frmEContentMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Try
+            If ApplicationSetting.SoftwareIcon IsNot Nothing Then Me.Icon = ApplicationSetting.SoftwareIcon
+            If ApplicationSetting.RibbonIcon IsNot Nothing Then Me.RibbonControl.ApplicationIcon = ApplicationSetting.RibbonIcon
+            If Not Me.Data.SetupDatabase Then
+                Me.Close()
+                Exit Sub
+            End If
+            Dim Look As New AppinfoEntity("LookFeel")
+            If Not Look.IsNew Then Me.DefaultLookAndFeel1.LookAndFeel.SetSkinStyle(Look.Propertyvalue)
+            For Each View As Control In New Control() {uiEbooks, uiArticles, uiContacts, uiSchedule, uiProjects, uiContent, uiHome}
+                View.Dock = DockStyle.Fill
+                Me.ClientPanel.Controls.Add(View)
+            Next
+            Me.uiHome.BringToFront()
+        Catch ex As Exception
+            DevExpress.XtraEditors.XtraMessageBox.Show(ex.ToString)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Pages are matched by their caption. A list is fetched when its page opens while it is empty.
+    ''' </summary>
+    Private Sub RibbonControl_SelectedPageChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles RibbonControl.SelectedPageChanged
+        Select Case Me.RibbonControl.SelectedPage.Text
+            Case "Home"
+                Me.uiHome.BringToFront()
+            Case "Ebooks"
+                If Me.Ebooks.Count = 0 Then Me.LoadEbooks()
+                Me.uiEbooks.BringToFront()
+            Case "Articles"
+                If Me.Articles.Count = 0 Then Me.LoadArticles()
+                Me.uiArticles.BringToFront()
+            Case "Purchased"
+                If Me.Content.Count = 0 Then Me.LoadContent()
+                Me.uiContent.BringToFront()
+            Case "Reminders"
+                If Me.Reminders.Count = 0 Then Me.Reminders.GetMulti(Nothing)
+                Me.uiSchedule.ReminderList = Me.Reminders
+                Me.uiSchedule.BringToFront()
+            Case "Outsource"
+                If Me.Contacts.Count = 0 Then Me.LoadContacts()
+                Me.uiContacts.BringToFront()
+            Case "Projects"
+                If Me.Projects.Count = 0 Then Me.LoadProjects()
+                Me.uiProjects.BringToFront()
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Do not call while the worker still runs: RunWorkerAsync throws when it is busy. The progress
+    ''' dialog closes when the worker completes.
+    ''' </summary>
+    Private Sub RunLoad(ByVal Worker As BackgroundWorker, ByVal What As String)
+        Worker.RunWorkerAsync()
+        Me.Progress.LabelText = "Please wait while " & What & " are loaded..."
+        Me.Progress.StartProgress()
+    End Sub
+
+    Private Sub LoadEbooks()
+        Me.uiEbooks.Documents = Nothing
+        Me.RunLoad(Me.LoadEbookWorker, "ebooks")
+    End Sub
+
+    Private Sub LoadArticles()
+        Me.uiArticles.Documents = Nothing
+        Me.RunLoad(Me.LoadArticleWorker, "articles")
+    End Sub
+
+    Private Sub LoadContacts()
+        Me.Contacts.GetMulti(Nothing)
+        Me.uiContacts.ContactList = Me.Contacts
+    End Sub
+
+    Private Sub LoadProjects()
+        Me.Projects.GetMulti(Nothing)
+        Me.uiProjects.Tasks = Me.Projects
+    End Sub
+
+#End Region
+
+#Region "Documents"
+
+    ''' <summary>
+    ''' A Nothing document is ignored. The document window takes the row out of List when the
+    ''' document is deleted, adds a new document to List when it is saved, and opens another new
+    ''' document of the kind.
+    ''' </summary>
+    Private Sub OpenDocument(ByVal Document As DocumentEntity, ByVal List As uiDocumentList, ByVal NewDocument As frmDocument.NewDoc)
+        If Document Is Nothing Then Exit Sub
+        Dim Form As New frmDocument(Document)
+        Form.SetDelete(Sub(d As DocumentEntity)
+                           Try
+                               List.RemoveRow(d)
+                           Catch ex As Exception
+                           End Try
+                       End Sub)
+        Form.SetSave(Sub(d As DocumentEntity)
+                         If d.IsNew Then List.Documents.Add(d)
+                     End Sub)
+        Form.SetNew(NewDocument)
+        Form.Show()
+    End Sub
+
+    Private Sub OpenEbook(ByVal Document As DocumentEntity)
+        Me.OpenDocument(Document, Me.uiEbooks, AddressOf Me.NewEbook)
+    End Sub
+
+    Private Sub OpenArticle(ByVal Document As DocumentEntity)
+        Me.OpenDocument(Document, Me.uiArticles, AddressOf Me.NewArticle)
+    End Sub
+
+    Private Sub NewEbook()
+        Me.OpenEbook(New EbookEntity)
+    End Sub
+
+    Private Sub NewArticle()
+        Me.OpenArticle(New ArticleEntity)
+    End Sub
+
+    Private Sub uiEbooks_OpenDocument_Clicked(ByVal Document As DocumentEntity) Handles uiEbooks.OpenDocument_Clicked
+        Me.OpenEbook(Document)
+    End Sub
+
+    Private Sub uiArticles_OpenDocument_Clicked(ByVal Document As DocumentEntity) Handles uiArticles.OpenDocument_Clicked
+        Me.OpenArticle(Document)
+    End Sub
+
+    Private Sub itmNewEbook_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmNewEbook.ItemClick, itmNewEbookTemp.ItemClick
+        Me.NewEbook()
+    End Sub
+
+    Private Sub itmNewArticle_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmNewArticle.ItemClick, itmATemplate.ItemClick
+        Me.NewArticle()
+    End Sub
+
+    Private Sub RibbonPageGroup3_CaptionButtonClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.Ribbon.RibbonPageGroupEventArgs) Handles RibbonPageGroup3.CaptionButtonClick
+        Me.NewArticle()
+    End Sub
+
+    Private Sub itmRefreshEbook_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmRefreshEbook.ItemClick
+        Me.LoadEbooks()
+    End Sub
+
+    Private Sub itmRefreshArticle_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmRefreshArticle.ItemClick
+        Me.LoadArticles()
+    End Sub
+
+    Private Sub itmDeleteEbook_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmDeleteEbook.ItemClick
+        Me.uiEbooks.DeleteSelected()
+    End Sub
+
+    Private Sub itmDeleteArticle_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmDeleteArticle.ItemClick
+        Me.uiArticles.DeleteSelected()
+    End Sub
+
+#End Region
+
+#Region "Reminders, Contacts and Projects"
+
+    Private Sub itmNewReminder_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmNewReminder.ItemClick
+        Me.uiSchedule.NewReminder()
+    End Sub
+
+    Private Sub itmDeleteReminder_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmDeleteReminder.ItemClick
+        Me.uiSchedule.DeleteReminders()
+    End Sub
+
+    ''' <summary>
+    ''' The list is fetched again when the contact window closes, so new and changed contacts show.
+    ''' </summary>
+    Private Sub OpenContactForm(ByVal Contact As ContactEntity)
+        Dim Form As New frmContact(Contact)
+        Form.SetOpen(AddressOf Me.NewContact)
+        Form.SetDelete(AddressOf Me.DeleteContact)
+        AddHandler Form.FormClosed, Sub() Me.LoadContacts()
+        Form.Show()
+    End Sub
+
+    Private Sub NewContact(ByVal sender As Object, ByVal e As EventArgs)
+        Me.OpenContactForm(New ContactEntity)
+    End Sub
+
+    Private Sub DeleteContact(ByRef Contact As ContactEntity)
+        Me.uiContacts.RemoveRow(Contact)
+    End Sub
+
+    Private Sub itmNewOutsource_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmNewOutsource.ItemClick
+        Me.NewContact(sender, e)
+    End Sub
+
+    Private Sub itmRefreshOutsource_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmRefreshOutsource.ItemClick
+        Me.LoadContacts()
+    End Sub
+
+    Private Sub itmDeleteOutsource_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmDeleteOutsource.ItemClick
+        Me.uiContacts.DeleteSelected()
+    End Sub
+
+    ''' <summary>
+    ''' The project list, where projects are made, changed and deleted.
+    ''' </summary>
+    Private Sub OpenProjectForm()
+        Using dlg As New dlgProjectList
+            dlg.ShowDialog()
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A new task starts today and lasts a week; it joins the time line once saved.
+    ''' </summary>
+    Private Sub NewProjectTask()
+        Dim Task As New ProjectoutsourceEntity
+        Task.Startdate = Date.Today
+        Task.Enddate = Date.Today.AddDays(7)
+        If Me.EditProjectTask(Task) Then
+            Me.Projects.Add(Task)
+            Me.uiProjects.Tasks = Me.Projects
+        End If
+    End Sub
+
+    Private Sub OpenProjectTaskForm(ByVal Task As ProjectoutsourceEntity)
+        If Task IsNot Nothing AndAlso Me.EditProjectTask(Task) Then Me.uiProjects.Reshow()
+    End Sub
+
+    ''' <summary>
+    ''' The project task form: OK copies the fields back and saves the task. Its project and its
+    ''' outsource contact are chosen from those recorded (keys compared trimmed, as CHAR keys come
+    ''' back padded).
+    ''' </summary>
+    Private Function EditProjectTask(ByVal Task As ProjectoutsourceEntity) As Boolean
+        Dim ProjectList As New ProjectsCollection
+        Dim People As New ContactCollection
+        ProjectList.GetMulti(Nothing)
+        People.GetMulti(Nothing)
+        Dim Project As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .DisplayMember = "Projectname"}
+        Dim Outsource As New ComboBox With {.DropDownStyle = ComboBoxStyle.DropDownList, .DisplayMember = "Companyname"}
+        Project.Items.AddRange(ProjectList.Cast(Of Object)().ToArray())
+        Outsource.Items.AddRange(People.Cast(Of Object)().ToArray())
+        Project.SelectedItem = ProjectList.Cast(Of ProjectsEntity)().FirstOrDefault(Function(p) Trim(p.Id) = Trim(Task.Projectid))
+        Outsource.SelectedItem = People.Cast(Of ContactEntity)().FirstOrDefault(Function(c) Trim(c.Id) = Trim(Task.Outsourceid))
+        Dim Fields() As Control = {New TextBox With {.Text = Task.Task}, New TextBox With {.Text = Task.Status}, _
+            New DateTimePicker With {.Value = Task.Startdate}, New DateTimePicker With {.Value = Task.Enddate}, _
+            New NumericUpDown With {.DecimalPlaces = 2, .Maximum = 9999, .Value = Task.Cost}, Project, Outsource, _
+            New TextBox With {.Text = Task.Description, .Multiline = True}}
+        If Not dlgFields.Ask(Me, "Project Task", {"Task", "Status", "Start", "End", "Cost", "Project", "Outsource", "Description"}, Fields) Then Return False
+        Task.Task = Fields(0).Text
+        Task.Status = Fields(1).Text
+        Task.Startdate = DirectCast(Fields(2), DateTimePicker).Value.Date
+        Task.Enddate = DirectCast(Fields(3), DateTimePicker).Value.Date
+        Task.Cost = DirectCast(Fields(4), NumericUpDown).Value
+        If Project.SelectedItem IsNot Nothing Then Task.Projectid = DirectCast(Project.SelectedItem, ProjectsEntity).Id
+        If Outsource.SelectedItem IsNot Nothing Then Task.Outsourceid = DirectCast(Outsource.SelectedItem, ContactEntity).Id
+        Task.Description = Fields(7).Text
+        Try
+            Task.Save()
+        Catch ex As Exception
+            DevExpress.XtraEditors.XtraMessageBox.Show(ex.ToString, "Save Error")
+            Return False
+        End Try
+        Return True
+    End Function
+
+    Private Sub itmNewProjectTask_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmNewProjectTask.ItemClick
+        Me.NewProjectTask()
+    End Sub
+
+    Private Sub itmDeleteProjectTask_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmDeleteProjectTask.ItemClick
+        Me.uiProjects.DeleteSelected()
+    End Sub
+
+    Private Sub itmRefreshProject_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmRefreshProject.ItemClick
+        Me.LoadProjects()
+    End Sub
+
+    Private Sub RibbonPageGroup5_CaptionButtonClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.Ribbon.RibbonPageGroupEventArgs) Handles RibbonPageGroup5.CaptionButtonClick
+        Me.uiContent.LoadNewContent()
+    End Sub
+
+    ''' <summary>
+    ''' Applies the skin and stores it as the "LookFeel" setting, which the next start applies.
+    ''' </summary>
+    Private Sub UpdateSkin(ByVal SkinName As String)
+        Me.DefaultLookAndFeel1.LookAndFeel.SetSkinStyle(SkinName)
+        Try
+            Dim Look As New AppinfoEntity("LookFeel")
+            If Look.IsNew Then Look.PropertyField = "LookFeel"
+            Look.Propertyvalue = SkinName
+            Look.Save()
+        Catch ex As Exception
+            DevExpress.XtraEditors.XtraMessageBox.Show(ex.ToString, "Skin Error")
+        End Try
+    End Sub
+
+#End Region
+
 #Region "Tool Strip Click"
 
     Private Sub itmOpenEbook_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmOpenEbook.ItemClick
@@ -151,13 +483,14 @@ Partial Public Class frmEContentMain
 
     ''' <summary>
     ''' Fills the skin gallery with one item per installed skin. Skins whose name contains "Office"
-    ''' go to group 1 and all others to group 0, so the gallery must already have at least two
-    ''' groups.
+    ''' go to group 1 and all others to group 0; the designer makes only group 0, so group 1 is
+    ''' added here.
     ''' </summary>
     Private Sub InitSkinGallery()
         ' One button is reused for every skin. Its skin is switched before each pair of images is
         ' drawn, so each preview shows that skin.
         Dim btn As New DevExpress.XtraEditors.SimpleButton()
+        If rgbiSkins.Gallery.Groups.Count < 2 Then rgbiSkins.Gallery.Groups.Add(New DevExpress.XtraBars.Ribbon.GalleryItemGroup With {.Caption = "Office Skins"})
         For Each container As DevExpress.Skins.SkinContainer In DevExpress.Skins.SkinManager.Default.Skins
             btn.LookAndFeel.SetSkinStyle(container.SkinName)
             Dim item As New DevExpress.XtraBars.Ribbon.GalleryItem()
@@ -379,7 +712,7 @@ Partial Public Class frmEContentMain
         uiContent.SaveAs()
     End Sub
 
-    Private Sub itmPurchaseSaveAll_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmPurchaseSaveAll.ItemClick
+    Private Sub itmPurchaseSaveAll_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmPurchaseSaveAll.ItemClick, itmPurchaseSaveDrop.ItemClick
         uiContent.SaveAll()
     End Sub
 

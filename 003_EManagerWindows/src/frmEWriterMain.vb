@@ -15,6 +15,63 @@ Public Class frmEWriterMain
     Private Progress As New dlgProgress
     Private WithEvents LoadEbookWorker As New System.ComponentModel.BackgroundWorker
     Private WithEvents LoadArticleWorker As New System.ComponentModel.BackgroundWorker
+    Private Skin As Skins
+
+    ''' <summary>
+    ''' Skins the program's start can choose; each is the look-and-feel skin of the same name in words
+    ''' (SteelPink is "Steel Pink").
+    ''' </summary>
+    Public Enum Skins
+        SteelPink
+    End Enum
+
+    ''' <summary>
+    ''' The program's start sets these after the constructor; each takes effect on the window at once.
+    ''' </summary>
+    Public Property SoftwareTitle() As String
+        Get
+            Return Me.Text
+        End Get
+        Set(ByVal value As String)
+            Me.Text = value
+            Me.uiHome.Title = value
+        End Set
+    End Property
+
+    Public Property SkinName() As Skins
+        Get
+            Return Me.Skin
+        End Get
+        Set(ByVal value As Skins)
+            Me.Skin = value
+            Me.DefaultLookAndFeel1.LookAndFeel.SetSkinStyle(System.Text.RegularExpressions.Regex.Replace(value.ToString, "\B([A-Z])", " $1"))
+        End Set
+    End Property
+
+    Public Property WebLink() As String
+        Get
+            Return Me.uiHome.WebLink
+        End Get
+        Set(ByVal value As String)
+            Me.uiHome.WebLink = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' An image file shown by the splash screen when the window loads.
+    ''' </summary>
+    Private SplashFile As String
+    Public Property SplashPicture() As String
+        Get
+            Return Me.SplashFile
+        End Get
+        Set(ByVal value As String)
+            Me.SplashFile = value
+            Me.SplashControl1.SplashImage = New Bitmap(value)
+            Me.SplashControl1.AutoMode = True
+        End Set
+    End Property
+
     Public Sub New()
 
         ' This call is required by the Windows Form Designer.
@@ -218,6 +275,7 @@ Public Class frmEWriterMain
         Dim Template As New TemplateEntity
         Dim Form As New frmDocument(Document)
         Form.SetDelete(AddressOf Me.DeleteEbook)
+        Form.SetSave(AddressOf Me.SaveEbook)
         Form.Show()
         Template = Nothing
     End Sub
@@ -266,6 +324,14 @@ Public Class frmEWriterMain
 
     Private Sub rpgEbook_CaptionButtonClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.Ribbon.RibbonPageGroupEventArgs) Handles rpgEbook.CaptionButtonClick
         Me.NewEbook()
+    End Sub
+
+    Private Sub RibbonPageGroup3_CaptionButtonClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.Ribbon.RibbonPageGroupEventArgs) Handles RibbonPageGroup3.CaptionButtonClick
+        Me.NewArticle()
+    End Sub
+
+    Private Sub itmATemplate_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmATemplate.ItemClick
+        Me.NewArticle()
     End Sub
 
     Private Sub rpgReminder_CaptionButtonClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.Ribbon.RibbonPageGroupEventArgs) Handles rpgReminder.CaptionButtonClick
@@ -328,7 +394,14 @@ Public Class frmEWriterMain
     Private Sub frmEWriterMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             ' If database setup fails, the form closes before any view is added.
+            If ApplicationSetting.SoftwareIcon IsNot Nothing Then Me.Icon = ApplicationSetting.SoftwareIcon
+            If ApplicationSetting.RibbonIcon IsNot Nothing Then Me.RibbonControl.ApplicationIcon = ApplicationSetting.RibbonIcon
             If Not Me.Data.SetupDatabase Then
+                Me.Close()
+                Exit Sub
+            End If
+            ' The trial counter runs once the database is set up; an ended trial closes the window.
+            If Not Me.Activation() Then
                 Me.Close()
                 Exit Sub
             End If

@@ -1,0 +1,1 @@
+-- Statements that bring an older database up to this version go here; there are none yet.

@@ -1,0 +1,270 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+Imports System.Windows.Forms
+Imports EManager.EntityClasses
+Imports EManager.Windows
+Imports Xunit
+
+' The document editor (frmDocument) as the writer window opens it: a new EbookEntity on a data
+' folder and database the test makes as Database does; its dialogs are answered as a user would.
+Public Class DocumentEditorTests
+    Implements IDisposable
+
+    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "editor-" & Guid.NewGuid().ToString("N"))
+    Private Shared ReadOnly Ready As Boolean = MakeData()
+    Private ReadOnly Answers As New Queue(Of Action(Of Form))
+
+    Private Shared Function MakeData() As Boolean
+        Database.DirectoryPath = Folder
+        Database.DataPath = Path.Combine(Folder, "ETIGERCONTENT.EZC")
+        Dim Data As New Database
+        EManager.HelperClasses.DbUtils.ActualConnectionString = Data.GetConnection
+        Return Data.SetupDatabase()
+    End Function
+
+    Public Sub New()
+        Assert.True(Ready)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Assert.Empty(Answers)
+    End Sub
+
+    ''' <summary>
+    ''' Runs the job on an STA thread, as the program's main thread, with a timer that answers each
+    ''' modal window with the next queued answer.
+    ''' </summary>
+    Private Sub RunUi(ByVal Job As Action)
+        Dim Failure As ExceptionDispatchInfo = Nothing
+        Dim T As New Thread(Sub()
+                                Dim Answering As New System.Windows.Forms.Timer With {.Interval = 50}
+                                Dim Last As Form = Nothing
+                                AddHandler Answering.Tick, Sub()
+                                                               Dim Top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                                                               If Top Is Nothing OrElse Top Is Last OrElse Answers.Count = 0 Then Return
+                                                               Last = Top
+                                                               Try
+                                                                   Answers.Dequeue()(Top)
+                                                               Catch ex As Exception
+                                                                   If Failure Is Nothing Then Failure = ExceptionDispatchInfo.Capture(ex)
+                                                                   Top.Close()
+                                                               End Try
+                                                           End Sub
+                                Answering.Start()
+                                Try
+                                    Job()
+                                Catch ex As Exception
+                                    Failure = ExceptionDispatchInfo.Capture(ex)
+                                Finally
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                        f.Close()
+                                    Next
+                                    Answering.Dispose()
+                                End Try
+                            End Sub)
+        T.SetApartmentState(ApartmentState.STA)
+        T.Start()
+        Assert.True(T.Join(TimeSpan.FromMinutes(2)), "the window hung")
+        If Failure IsNot Nothing Then Failure.Throw()
+    End Sub
+
+    Private Shared Sub Pump()
+        For i As Integer = 1 To 20
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The editor as frmEWriterMain opens it, shown.
+    ''' </summary>
+    Private Shared Function Open(ByVal Document As DocumentEntity) As frmDocument
+        Dim Editor As New frmDocument(Document)
+        Editor.Show()
+        Pump()
+        Return Editor
+    End Function
+
+    Private Shared Function Editor(ByVal Window As frmDocument) As Control
+        Return Window.Controls.Find("TextControl", True)(0)
+    End Function
+
+    ''' <summary>
+    ''' Clicks a bar item of the window (raises its ItemClick as a click does) and lets the window work.
+    ''' </summary>
+    Private Shared Sub Click(ByVal Window As Form, ByVal Item As String)
+        Dim Target As Object = Window.GetType().GetProperty(Item, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Window, Nothing)
+        GetType(DevExpress.XtraBars.BarItem).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Target, New Object() {Nothing})
+        Pump()
+    End Sub
+
+    Private Shared Function All(ByVal Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(All(c)))
+    End Function
+
+    Private Shared Sub Press(ByVal Window As Control, ByVal Caption As String)
+        All(Window).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = Caption).PerformClick()
+    End Sub
+
+    Private Shared Sub Fill(ByVal Window As Form, ByVal Field As String, ByVal Value As String)
+        Window.Controls.Find(Field, True)(0).Text = Value
+    End Sub
+
+    ''' <summary>
+    ''' Answers dlgDocumentName with the given name and OK, leaving its other fields as shown.
+    ''' </summary>
+    Private Sub AnswerName(ByVal Name As String)
+        Answers.Enqueue(Sub(f)
+                            Fill(f, "txtName", Name)
+                            Press(f, "Ok")
+                        End Sub)
+    End Sub
+
+    Private Shared Function FileOf(ByVal Document As DocumentEntity) As String
+        Return Path.Combine(Folder, Document.Id.Trim())
+    End Function
+
+    <Fact>
+    Public Sub FirstSaveAsksTheDetailsWritesEntityAndTextAndReopeningLoadsIt()
+        Dim Category As New CategoryEntity With {.Categorytype = "Cat " & Guid.NewGuid().ToString("N").Substring(0, 8)}
+        Category.Save()
+        Dim Book As New EbookEntity
+        Dim Owner As New List(Of DocumentEntity)
+        RunUi(Sub()
+                  Dim Window As frmDocument = Open(Book)
+                  Window.SetSave(Sub(d) Owner.Add(d))
+                  Editor(Window).Text = "Chapter one" & vbLf & "It was a dark night."
+                  ' The category comes through its picker: the dialog's row is chosen and selected.
+                  Answers.Enqueue(Sub(f)
+                                      Fill(f, "txtName", "My book")
+                                      Fill(f, "txtNiche", "Crime")
+                                      Fill(f, "txtDescription", "A short one")
+                                      f.BeginInvoke(New Action(Sub()
+                                                                   Press(f.Controls.Find("txtCategory", True)(0), "...")
+                                                                   Press(f, "Ok")
+                                                               End Sub))
+                                  End Sub)
+                  Answers.Enqueue(Sub(f)
+                                      Dim Grid As DataGridView = All(f).OfType(Of DataGridView)().Single()
+                                      Dim Row As DataGridViewRow = Grid.Rows.Cast(Of DataGridViewRow)().First(Function(r) TypeOf r.DataBoundItem Is CategoryEntity AndAlso CType(r.DataBoundItem, CategoryEntity).Categorytype = Category.Categorytype)
+                                      Grid.CurrentCell = Row.Cells(0)
+                                      Row.Selected = True
+                                      Click(f, "itmSelect")
+                                  End Sub)
+                  Click(Window, "itmSave")
+                  Assert.Equal("My book", Window.Text)
+                  Window.Close()
+
+                  Assert.Equal({Book}, Owner)
+                  Dim Stored As New DocumentEntity(Book.Id)
+                  Assert.False(Stored.IsNew)
+                  Assert.Equal("My book", Stored.Name)
+                  Assert.Equal(Category.Categorytype, Stored.Category)
+                  Assert.Equal("Crime", Stored.Niche)
+                  Assert.Equal("A short one", Stored.Description)
+                  Assert.Equal(1, Stored.Discrimator)
+                  Assert.True(File.Exists(FileOf(Book)))
+
+                  Window = Open(Stored)
+                  Assert.Equal("My book", Window.Text)
+                  Assert.Equal("Chapter one" & vbLf & "It was a dark night.", Editor(Window).Text.TrimEnd(ChrW(10)))
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SavingAnExistingDocumentKeepsItsDetails()
+        Dim Book As New EbookEntity With {.Name = "Kept", .Niche = "Travel", .Category = "Guides", .Description = "Old text"}
+        Book.Save()
+        Dim Shown As String = ""
+        RunUi(Sub()
+                  Dim Window As frmDocument = Open(New DocumentEntity(Book.Id))
+                  ' Document Info shows the stored details; OK keeps them.
+                  Answers.Enqueue(Sub(f)
+                                      Shown = f.Controls.Find("txtNiche", True)(0).Text
+                                      Press(f, "Ok")
+                                  End Sub)
+                  Click(Window, "itmDocInfo")
+                  Click(Window, "itmSave")
+              End Sub)
+        Assert.Equal("Travel", Shown)
+        Dim Stored As New DocumentEntity(Book.Id)
+        Assert.Equal({"Kept", "Travel", "Guides", "Old text"}, {Stored.Name, Stored.Niche, Stored.Category, Stored.Description})
+    End Sub
+
+    <Fact>
+    Public Sub AFailingOwnerStopsTheSaveAndWritesNoFile()
+        Dim Book As New EbookEntity With {.Name = "Refused"}
+        Dim Shown As String = ""
+        RunUi(Sub()
+                  Dim Window As frmDocument = Open(Book)
+                  Window.SetSave(Sub(d) Throw New InvalidOperationException("list is gone"))
+                  Answers.Enqueue(Sub(f)
+                                      Shown = f.Text
+                                      Press(f, "OK")
+                                  End Sub)
+                  Click(Window, "itmSave")
+              End Sub)
+        Assert.Equal("Document Save Error", Shown)
+        Assert.True(New DocumentEntity(Book.Id).IsNew)
+        Assert.False(File.Exists(FileOf(Book)))
+    End Sub
+
+    <Fact>
+    Public Sub DeleteAsksThenCallsTheOwnerAndCloses()
+        Dim Book As New EbookEntity With {.Name = "Doomed"}
+        Dim Deleted As New List(Of DocumentEntity)
+        RunUi(Sub()
+                  Dim Window As frmDocument = Open(Book)
+                  Window.SetDelete(Sub(d) Deleted.Add(d))
+                  Answers.Enqueue(Sub(f) Press(f, "No"))
+                  Click(Window, "itmDelete")
+                  Assert.Empty(Deleted)
+                  Assert.True(Window.Visible)
+                  Answers.Enqueue(Sub(f) Press(f, "Yes"))
+                  Click(Window, "itmDelete")
+                  Assert.Equal({CType(Book, DocumentEntity)}, Deleted)
+                  Assert.True(Window.IsDisposed OrElse Not Window.Visible)
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NewCallsTheOwner()
+        Dim Calls As Integer = 0
+        RunUi(Sub()
+                  Dim Window As frmDocument = Open(New EbookEntity)
+                  Window.SetNew(Sub() Calls += 1)
+                  Click(Window, "itmNew")
+              End Sub)
+        Assert.Equal(1, Calls)
+    End Sub
+
+    <Fact>
+    Public Sub PdfExportWritesAnEncryptedPdfAndKeepsTheOptions()
+        Dim Book As New EbookEntity With {.Name = "Secret book"}
+        Dim Pdf As String = Path.Combine(Folder, "secret.pdf")
+        RunUi(Sub()
+                  Dim Window As frmDocument = Open(Book)
+                  Editor(Window).Text = "Only for readers with the password."
+                  ' Cancel exports nothing and keeps the document as it was.
+                  Answers.Enqueue(Sub(f) Press(f, "Cancel"))
+                  Click(Window, "itmPDF")
+                  Assert.True(Book.IsNew)
+                  Answers.Enqueue(Sub(f)
+                                      Fill(f, "txtFile", Pdf)
+                                      Fill(f, "txtDocumentPassword", "open-me")
+                                      Fill(f, "txtPermissionPassword", "owner")
+                                      DirectCast(f.Controls.Find("cboPrinting", True)(0), ComboBox).SelectedItem = "None"
+                                      Press(f, "Export")
+                                  End Sub)
+                  Click(Window, "itmPDF")
+              End Sub)
+        Assert.Contains("/Encrypt", File.ReadAllText(Pdf))
+        Assert.ThrowsAny(Of Exception)(Sub() PdfSharp.Pdf.IO.PdfReader.Open(Pdf, PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import))
+        Assert.Equal(1, PdfSharp.Pdf.IO.PdfReader.Open(Pdf, "open-me", PdfSharp.Pdf.IO.PdfDocumentOpenMode.Import).PageCount)
+        Dim Stored As New DocumentEntity(Book.Id)
+        Assert.Equal({"open-me", "owner", "None"}, {Stored.Documentpassword, Stored.Permissionpassword, Stored.Printingallowed})
+    End Sub
+
+End Class
