@@ -17,15 +17,21 @@ Public Class DocumentEditorTests
     Private ReadOnly Answers As New Queue(Of Action(Of Form))
 
     Private Shared Function MakeData() As Boolean
+        Return UseData().SetupDatabase()
+    End Function
+
+    ''' <summary>Points the program's shared data folder and connection at this class's own.</summary>
+    Private Shared Function UseData() As Database
         Database.DirectoryPath = Folder
         Database.DataPath = Path.Combine(Folder, "ETIGERCONTENT.EZC")
         Dim Data As New Database
         EManager.HelperClasses.DbUtils.ActualConnectionString = Data.GetConnection
-        Return Data.SetupDatabase()
+        Return Data
     End Function
 
     Public Sub New()
         Assert.True(Ready)
+        UseData()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

@@ -13,6 +13,7 @@ Imports Xunit
 ''' own rows and checks only those.
 ''' </summary>
 Public Class EManagerDataTests
+    Private Shared ConnectionString As String
     Private Shared ReadOnly Ready As Boolean = MakeDatabase()
 
     Private Shared Function MakeDatabase() As Boolean
@@ -28,12 +29,13 @@ Public Class EManagerDataTests
                 End Using
             Next
         End Using
-        DbUtils.ActualConnectionString = cs
+        ConnectionString = cs
         Return True
     End Function
 
     Public Sub New()
         Assert.True(Ready)
+        DbUtils.ActualConnectionString = ConnectionString
     End Sub
 
     Private Shared Function Tag() As String

@@ -204,7 +204,9 @@ Public Class Database
 
     Private Function CheckVersion() As VersionCheck
         'Checks the host database to determine the database version
-        Dim programVersion As New Version(Application.ProductVersion.ToString)
+        ' ProductVersion is the informational version, which may carry a "-" or "+" suffix that
+        ' Version can't read: only the numbers before it are compared.
+        Dim programVersion As New Version(Application.ProductVersion.ToString.Split("-"c, "+"c)(0))
 
         Try
 
@@ -213,7 +215,7 @@ Public Class Database
             End If
 
             Dim DBVersion As EntityClasses.AppinfoEntity = EntityClasses.AppinfoEntity.GetVersion
-            Dim DBVersionNO As New Version(DBVersion.Propertyvalue)
+            Dim DBVersionNO As New Version(DBVersion.Propertyvalue.Split("-"c, "+"c)(0))
 
             If DBVersionNO = programVersion Then
                 Return VersionCheck.Equal
