@@ -122,16 +122,22 @@ Public Class RebranderTests
         Database.GetCollection(software)
         Builder.GetSoftware(software(0))
         Dim banners As EntityCollection(Of BannerEntity) = software(0).Banner
-        Assert.Equal({"", "http://banner.example/"}, banners.Select(Function(x) x.Bannerurl))
+        Assert.Equal({"", "http://banner.example/"}, banners.Select(Function(x) x.Bannerurl).OrderBy(Function(u) u))
         Dim item As New BarEditItem With {.Edit = New RepositoryItemPictureEdit}
         Dim rotator As New Banner With {.PictureBarItem = item, .SoftwareBanners = banners}
         Assert.Same(banners(0).Bannerimage, item.EditValue)
         Invoke(rotator, "BannerTimer_Tick")
         Assert.Same(banners(1).Bannerimage, item.EditValue)
-        ' The linked banner starts IExplore.exe, which this machine lacks.
-        Assert.IsType(Of System.ComponentModel.Win32Exception)(Assert.Throws(Of TargetInvocationException)(Sub() Invoke(rotator, "BannerRepository_Click")).InnerException)
         Invoke(rotator, "BannerTimer_Tick")
         Assert.Same(banners(0).Bannerimage, item.EditValue)
-        Invoke(rotator, "BannerRepository_Click")
+        For Each position In {0, 1}
+            If banners(position).Bannerurl = "" Then
+                Invoke(rotator, "BannerRepository_Click")
+            Else
+                ' The linked banner starts IExplore.exe, which this machine lacks.
+                Assert.IsType(Of System.ComponentModel.Win32Exception)(Assert.Throws(Of TargetInvocationException)(Sub() Invoke(rotator, "BannerRepository_Click")).InnerException)
+            End If
+            Invoke(rotator, "BannerTimer_Tick")
+        Next
     End Sub
 End Class

@@ -1,6 +1,9 @@
 ' Stand-in for the DevExpress XtraGrid (grid control, grid view, grid columns): a Windows Forms
 ' DataGridView bound to the DataSource list, one text column per visible GridColumn bound by its
-' FieldName; the GridView answers for rows by their index. Written from the project's callers.
+' FieldName; the GridView answers for rows by their index. The new item row is a clickable strip
+' docked above the grid in its parent, showing NewItemRowText: a click adds an item through the
+' bound list (IBindingList.AddNew) and edits it; left blank, the item is taken out again. Written
+' from the project's callers.
 Imports DevExpress.XtraGrid.Columns
 Imports DevExpress.XtraGrid.Views.Grid
 
@@ -11,7 +14,7 @@ Namespace DevExpress.XtraGrid
 
     Public Class GridControl
         Inherits DataGridView
-        Private fView As GridView
+        Private fView As GridView, fNewItem As Object
         Public ReadOnly Property EmbeddedNavigator As New EmbeddedNavigator
         Public ReadOnly Property LookAndFeel As New LookAndFeel.UserLookAndFeel(Nothing, Nothing)
         Public ReadOnly Property RepositoryItems As New List(Of XtraEditors.Repository.RepositoryItem)
@@ -46,8 +49,39 @@ Namespace DevExpress.XtraGrid
                 Columns.Add(col)
             Next
             MultiSelect = fView.OptionsSelection.MultiSelect
-            AllowUserToAddRows = fView.OptionsView.NewItemRowPosition <> NewItemRowPosition.None AndAlso fView.OptionsBehavior.Editable
+            AllowUserToAddRows = False
             [ReadOnly] = Not fView.OptionsBehavior.Editable
+            If fView.OptionsView.NewItemRowPosition = NewItemRowPosition.None OrElse [ReadOnly] Then Return
+            Dim strip As New Label With {.Text = fView.NewItemRowText, .Dock = DockStyle.Top, .Height = RowTemplate.Height + 2, .TextAlign = ContentAlignment.MiddleLeft, .ForeColor = Color.DimGray, .BackColor = Color.WhiteSmoke, .BorderStyle = BorderStyle.FixedSingle, .Cursor = Cursors.Hand}
+            AddHandler strip.Click, Sub() AddNewItem()
+            Parent.Controls.Add(strip)
+        End Sub
+
+        ''' <summary>Adds an item to the bound list, focuses its row and edits its first editable cell.</summary>
+        Private Sub AddNewItem()
+            Dim list As IBindingList = TryCast(ListBindingHelper.GetList(DataSource, DataMember), IBindingList)
+            If list Is Nothing OrElse Not list.AllowNew OrElse Not EndEdit() Then Return
+            DropBlankNewItem()
+            fNewItem = list.AddNew()
+            Dim i As Integer = list.IndexOf(fNewItem)
+            Dim col As DataGridViewColumn = Columns.Cast(Of DataGridViewColumn)().FirstOrDefault(Function(c) c.Visible AndAlso Not c.ReadOnly)
+            If i < 0 OrElse i >= Rows.Count OrElse col Is Nothing Then Return
+            Focus()
+            CurrentCell = Rows(i).Cells(col.Index)
+            BeginEdit(True)
+        End Sub
+
+        Protected Overrides Sub OnCurrentCellChanged(ByVal e As EventArgs)
+            MyBase.OnCurrentCellChanged(e)
+            If fNewItem IsNot Nothing AndAlso (CurrentRow Is Nothing OrElse CurrentRow.DataBoundItem IsNot fNewItem) Then BeginInvoke(New MethodInvoker(AddressOf DropBlankNewItem))
+        End Sub
+
+        ''' <summary>Takes the added item out of the list again when its row was left with every cell blank.</summary>
+        Friend Sub DropBlankNewItem()
+            Dim item As Object = fNewItem
+            fNewItem = Nothing
+            Dim row As DataGridViewRow = Rows.Cast(Of DataGridViewRow)().FirstOrDefault(Function(r) item IsNot Nothing AndAlso r.DataBoundItem Is item)
+            If row IsNot Nothing AndAlso row.Cells.Cast(Of DataGridViewCell)().All(Function(c) Convert.ToString(c.Value) = "") Then DirectCast(ListBindingHelper.GetList(DataSource, DataMember), IList).Remove(item)
         End Sub
 
         Protected Overrides Sub OnDoubleClick(ByVal e As EventArgs)
@@ -162,6 +196,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         ''' <summary>Ends the cell edit and writes it to the row's object.</summary>
         Public Sub UpdateCurrentRow()
             GridControl.EndEdit()
+            GridControl.DropBlankNewItem()
             Dim cm As CurrencyManager = TryCast(GridControl.BindingContext(GridControl.DataSource), CurrencyManager)
             If GridControl.DataSource IsNot Nothing AndAlso cm IsNot Nothing Then cm.EndCurrentEdit()
         End Sub

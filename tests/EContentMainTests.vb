@@ -1,0 +1,356 @@
+Imports System.IO
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+Imports System.Windows.Forms
+Imports EManager
+Imports EManager.EntityClasses
+Imports EManager.CollectionClasses
+Imports EManager.Windows
+Imports Xunit
+
+' The content manager's jobs, clicked through frmEContentMain made as the program's start makes it,
+' on a data folder and database of the test's own; its messages and dialogs are answered as a user
+' would answer them.
+Public Class EContentMainTests
+    Implements IDisposable
+
+    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "econtent-" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly Answers As New Queue(Of Action(Of Form))
+    Private ReadOnly Seen As New List(Of String)
+
+    ''' <summary>
+    ''' The pools are left alone: clearing them can wait forever on the embedded engine here.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Directory.Delete(Folder, True)
+        Catch
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Mono's Windows Forms hands every background worker's report to the first UI thread of the
+    ''' process, so all windows of these tests live on one UI thread that keeps running and takes
+    ''' over that role.
+    ''' </summary>
+    Private Shared ReadOnly UiHost As Form = StartUiThread()
+
+    Private Shared Function StartUiThread() As Form
+        Dim Host As Form = Nothing
+        Dim Ready As New ManualResetEventSlim()
+        Dim T As New Thread(Sub()
+                                Host = New Form
+                                Dim Handle As IntPtr = Host.Handle
+                                ' Mono keeps that thread's control in a shared field: it is made anew on this thread.
+                                For Each F As FieldInfo In GetType(WindowsFormsSynchronizationContext).GetFields(BindingFlags.Static Or BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(Control))
+                                    Dim Marshal As New Control
+                                    Marshal.CreateControl()
+                                    F.SetValue(Nothing, Marshal)
+                                Next
+                                Ready.Set()
+                                Application.Run()
+                            End Sub) With {.IsBackground = True}
+        T.SetApartmentState(ApartmentState.STA)
+        T.Start()
+        Ready.Wait()
+        Return Host
+    End Function
+
+    ''' <summary>
+    ''' Runs the job on the UI thread with a timer that answers each modal window (progress aside)
+    ''' with the next queued answer; every window is closed afterwards.
+    ''' </summary>
+    Private Sub RunUi(ByVal Job As Action(Of frmEContentMain))
+        Dim Failure As ExceptionDispatchInfo = Nothing
+        Dim Done As New ManualResetEventSlim()
+        UiHost.BeginInvoke(New MethodInvoker(Sub()
+                                                 Dim Answering As New System.Windows.Forms.Timer With {.Interval = 50}
+                                                 Dim Last As Form = Nothing
+                                                 AddHandler Answering.Tick, Sub()
+                                                                                Dim Top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not TypeOf f Is dlgProgress)
+                                                                                If Top Is Nothing OrElse Top Is Last OrElse Answers.Count = 0 Then Return
+                                                                                Last = Top
+                                                                                Seen.Add(Top.Text)
+                                                                                Answers.Dequeue()(Top)
+                                                                            End Sub
+                                                 Answering.Start()
+                                                 Try
+                                                     Database.DirectoryPath = Folder
+                                                     Database.DataPath = Path.Combine(Folder, "ETIGERCONTENT.EZC")
+                                                     Dim Main As New frmEContentMain
+                                                     Main.Show()
+                                                     Pump()
+                                                     Job(Main)
+                                                 Catch ex As Exception
+                                                     Failure = ExceptionDispatchInfo.Capture(ex)
+                                                 Finally
+                                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(w) w IsNot UiHost).ToList()
+                                                         f.Close()
+                                                     Next
+                                                     Answering.Dispose()
+                                                     Done.Set()
+                                                 End Try
+                                             End Sub))
+        Assert.True(Done.Wait(TimeSpan.FromMinutes(1)), "the window hung after: " & String.Join(", ", Seen))
+        If Failure IsNot Nothing Then Failure.Throw()
+    End Sub
+
+    Private Shared Sub Pump()
+        For i As Integer = 1 To 20
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Next
+    End Sub
+
+    Private Shared Function Member(ByVal Owner As Object, ByVal Name As String) As Object
+        Dim Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+        Dim P As PropertyInfo = Owner.GetType().GetProperty(Name, Flags)
+        Return If(P IsNot Nothing, P.GetValue(Owner, Nothing), Owner.GetType().GetField(Name, Flags).GetValue(Owner))
+    End Function
+
+    ''' <summary>
+    ''' Clicks a ribbon item of the window (or selects a ribbon page) and lets the window work.
+    ''' </summary>
+    Private Shared Sub Click(ByVal Window As Form, ByVal Item As String)
+        Dim Target As Object = Member(Window, Item)
+        If TypeOf Target Is DevExpress.XtraBars.Ribbon.RibbonPage Then
+            DirectCast(Member(Window, "RibbonControl"), DevExpress.XtraBars.Ribbon.RibbonControl).SelectedPage = Target
+        Else
+            GetType(DevExpress.XtraBars.BarItem).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Target, {Nothing})
+        End If
+        Pump()
+    End Sub
+
+    Private Shared Sub Press(ByVal Window As Form, ByVal Caption As String)
+        All(Window).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = Caption).PerformClick()
+    End Sub
+
+    Private Shared Function All(ByVal Parent As Control) As IEnumerable(Of Control)
+        Return Parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(All(c)))
+    End Function
+
+    Private Shared Sub ChooseFile(ByVal Window As Form, ByVal FileName As String)
+        Window.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+        Window.AcceptButton.PerformClick()
+    End Sub
+
+    Private Shared Function Grid(ByVal View As Control) As DataGridView
+        Return DirectCast(Member(View, "GridControl1"), DataGridView)
+    End Function
+
+    Private Shared Function Rows(Of T)(ByVal View As Control) As List(Of T)
+        Return Grid(View).Rows.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.DataBoundItem, T)).ToList()
+    End Function
+
+    Private Shared Sub SelectRows(ByVal View As Control, ByVal ParamArray Indexes() As Integer)
+        Grid(View).CurrentCell = Grid(View).Rows(Indexes(0)).Cells(0)
+        For Each i As Integer In Indexes
+            Grid(View).Rows(i).Selected = True
+        Next
+    End Sub
+
+    Private Shared Function Front(ByVal Main As frmEContentMain) As Control
+        Return DirectCast(Member(Main, "ClientPanel"), Control).Controls(0)
+    End Function
+
+    Private Shared Function Saved(Of T As DocumentEntity)(ByVal Document As T, ByVal Name As String) As T
+        Document.Name = Name
+        Document.Save()
+        Return Document
+    End Function
+
+    <Fact>
+    Public Sub EveryPageBringsItsViewWithItsList()
+        RunUi(Sub(Main)
+                  Assert.IsType(Of uiHomePage)(Front(Main))
+                  Saved(New EbookEntity, "Ebook one")
+                  Saved(New ArticleEntity, "Article one")
+                  Dim Pages = {Tuple.Create("rbpEbook", "uiEbooks"), Tuple.Create("rbpArticles", "uiArticles"), Tuple.Create("rbpPurchases", "uiContent"),
+                               Tuple.Create("rbpTasks", "uiSchedule"), Tuple.Create("rbpContacts", "uiContacts"), Tuple.Create("rbpProjects", "uiProjects"), Tuple.Create("rbpHome", "uiHome")}
+                  For Each Page In Pages
+                      Click(Main, Page.Item1)
+                      Assert.Same(Member(Main, Page.Item2), Front(Main))
+                  Next
+                  Assert.Equal({"Ebook one"}, Rows(Of DocumentEntity)(Member(Main, "uiEbooks")).Select(Function(d) d.Name))
+                  Assert.Equal({"Article one"}, Rows(Of DocumentEntity)(Member(Main, "uiArticles")).Select(Function(d) d.Name))
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EbookAndArticleItemsMakeRefreshAndDelete()
+        RunUi(Sub(Main)
+                  Click(Main, "rbpEbook")
+                  For Each Item In {"itmNewEbook", "itmNewEbookTemp"}
+                      Click(Main, Item)
+                      Dim Editor As frmDocument = Application.OpenForms.OfType(Of frmDocument)().Single()
+                      Assert.Equal(DocumentTypes.Ebook, CType(Member(Editor, "Doc"), DocumentEntity).Discrimator)
+                      Editor.Close()
+                  Next
+                  For Each Kind In {Tuple.Create("rbpEbook", "uiEbooks", "Ebook"), Tuple.Create("rbpArticles", "uiArticles", "Article")}
+                      Click(Main, Kind.Item1)
+                      Dim List As Control = Member(Main, Kind.Item2)
+                      Saved(If(Kind.Item3 = "Ebook", CType(New EbookEntity, DocumentEntity), New ArticleEntity), "Saved " & Kind.Item3)
+                      Click(Main, "itmRefresh" & Kind.Item3)
+                      Assert.Equal({"Saved " & Kind.Item3}, Rows(Of DocumentEntity)(List).Select(Function(d) d.Name))
+                      SelectRows(List, 0)
+                      Answers.Enqueue(Sub(f) Press(f, "Yes"))
+                      Click(Main, "itmDelete" & Kind.Item3)
+                      Assert.Empty(Rows(Of DocumentEntity)(List))
+                  Next
+                  Assert.Equal(0, DocumentEntity.GetEbooks().Count + DocumentEntity.GetArticles().Count)
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReminderItemsMakeAndDelete()
+        RunUi(Sub(Main)
+                  Click(Main, "rbpTasks")
+                  Answers.Enqueue(Sub(f)
+                                      f.Controls("Subject").Text = "Call the writer"
+                                      Press(f, "OK")
+                                  End Sub)
+                  Click(Main, "itmNewReminder")
+                  Dim Schedule As Control = Member(Main, "uiSchedule")
+                  Assert.Equal({"Call the writer"}, Rows(Of ReminderEntity)(Schedule).Select(Function(r) r.Subject))
+                  SelectRows(Schedule, 0)
+                  Answers.Enqueue(Sub(f) Press(f, "Yes"))
+                  Click(Main, "itmDeleteReminder")
+                  Assert.Empty(Rows(Of ReminderEntity)(Schedule))
+                  Dim Fetched As New ReminderCollection
+                  Fetched.GetMulti(Nothing)
+                  Assert.Equal(0, Fetched.Count)
+              End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' A task is made through the task form, drawn along the time line by its dates in every scale,
+    ''' changed through Open and deleted.
+    ''' </summary>
+    <Fact>
+    Public Sub ProjectTaskIsMadeShownByItsDatesChangedAndDeleted()
+        RunUi(Sub(Main)
+                  Dim Project As New ProjectsEntity With {.Projectname = "Book launch"}
+                  Project.Save()
+                  Dim Before As New ProjectoutsourceEntity With {.Task = "Earlier", .Startdate = Date.Today.AddDays(-3), .Enddate = Date.Today.AddDays(-2)}
+                  Before.Save()
+                  Click(Main, "rbpProjects")
+                  Dim Start As Date = Date.Today.AddDays(2)
+                  Answers.Enqueue(Sub(f)
+                                      f.Controls("Task").Text = "Cover art"
+                                      DirectCast(f.Controls("Start"), DateTimePicker).Value = Start
+                                      DirectCast(f.Controls("End"), DateTimePicker).Value = Start.AddDays(4)
+                                      DirectCast(f.Controls("Project"), ComboBox).SelectedIndex = 0
+                                      Press(f, "OK")
+                                  End Sub)
+                  Click(Main, "itmNewProjectTask")
+                  Dim Timeline As uiProjectTimeline = Member(Main, "uiProjects")
+                  Dim Task As ProjectoutsourceEntity = Timeline.Tasks.Cast(Of ProjectoutsourceEntity)().Single(Function(t) t.Task = "Cover art")
+                  Dim Stored As New ProjectoutsourceEntity(Task.Id)
+                  Assert.Equal(Start, Stored.Startdate)
+                  Assert.Equal(Trim(Project.Id), Trim(Stored.Projectid))
+
+                  Dim BarOf = Function(Of_ As ProjectoutsourceEntity) CType(GetType(uiProjectTimeline).GetMethod("BarOf", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Timeline, {Of_}), Drawing.RectangleF)
+                  Dim Earlier As ProjectoutsourceEntity = Timeline.Tasks.Cast(Of ProjectoutsourceEntity)().Single(Function(t) t.Task = "Earlier")
+                  Dim Scales = {Tuple.Create("DayView", 1.0), Tuple.Create("WeekView", 7.0)}
+                  For Each Scale In Scales
+                      CallByName(Timeline, Scale.Item1, CallType.Method)
+                      Assert.Equal(5 * 48 / Scale.Item2, BarOf(Task).Width, 3)
+                      Assert.Equal(5 * 48 / Scale.Item2, BarOf(Task).X - BarOf(Earlier).X, 3)
+                      Assert.True(BarOf(Task).Y > BarOf(Earlier).Y)
+                  Next
+                  Timeline.MonthView()
+                  Assert.Equal(5 * 48 / Date.DaysInMonth(Start.Year, Start.Month), BarOf(Task).Width, 0)
+
+                  ' A click on the task's row selects it; Open changes it through the same form.
+                  Dim Row As Integer = CInt(BarOf(Task).Y) + 2
+                  GetType(Control).GetMethod("OnMouseDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Timeline, {New MouseEventArgs(MouseButtons.Left, 1, 300, Row, 0)})
+                  Assert.Same(Task, Timeline.SelectedTask)
+                  Answers.Enqueue(Sub(f)
+                                      f.Controls("Status").Text = "Started"
+                                      Press(f, "OK")
+                                  End Sub)
+                  Click(Main, "itmOpenProjectTask")
+                  Assert.Equal("Started", New ProjectoutsourceEntity(Task.Id).Status)
+
+                  Answers.Enqueue(Sub(f) Press(f, "Yes"))
+                  Click(Main, "itmDeleteProjectTask")
+                  Assert.Equal({"Earlier"}, Timeline.Tasks.Cast(Of ProjectoutsourceEntity)().Select(Function(t) t.Task))
+                  Assert.True(New ProjectoutsourceEntity(Task.Id).IsNew)
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PurchasedContentIsAddedScannedSearchedAndDeleted()
+        RunUi(Sub(Main)
+                  Dim Files As String = Path.Combine(Folder, "bought")
+                  Directory.CreateDirectory(Path.Combine(Files, "more"))
+                  File.WriteAllText(Path.Combine(Files, "guide.txt"), "a guide")
+                  File.WriteAllText(Path.Combine(Files, "more", "report.pdf"), "a report")
+                  File.WriteAllText(Path.Combine(Files, "more", "notes.txt"), "notes")
+                  Click(Main, "rbpPurchases")
+                  Dim List As Control = Member(Main, "uiContent")
+                  Answers.Enqueue(Sub(f) ChooseFile(f, Path.Combine(Files, "guide.txt")))
+                  Click(Main, "itmPurchasedNew")
+                  Dim Editor As frmContent = Application.OpenForms.OfType(Of frmContent)().Single()
+                  Editor.Close()
+                  Assert.Equal({"guide"}, Rows(Of ResellercontentEntity)(List).Select(Function(c) c.Name))
+                  Assert.True(ResellercontentEntity.CheckFileLocation(Path.Combine(Files, "guide.txt")))
+
+                  ' The scan finds the two files not yet recorded and records them.
+                  Click(Main, "itmPurchasedScan")
+                  Dim Scan As frmContentSearch = Application.OpenForms.OfType(Of frmContentSearch)().Single()
+                  Scan.Controls("txtFolder").Text = Files
+                  Press(Scan, "Scan")
+                  Assert.Equal(2, DirectCast(Scan.Controls("lstFiles"), CheckedListBox).CheckedItems.Count)
+                  Press(Scan, "Record")
+                  Scan.Close()
+                  Click(Main, "itmPurchasedRefresh")
+                  Assert.Equal(3, Rows(Of ResellercontentEntity)(List).Count)
+
+                  Answers.Enqueue(Sub(f)
+                                      f.Controls("File Type").Text = "txt"
+                                      Press(f, "OK")
+                                  End Sub)
+                  Click(Main, "itmPurchasedSearch")
+                  Assert.Equal({"guide", "notes"}, Rows(Of ResellercontentEntity)(List).Select(Function(c) c.Name).OrderBy(Function(n) n))
+
+                  SelectRows(List, 0, 1)
+                  Answers.Enqueue(Sub(f) Press(f, "Yes"))
+                  Click(Main, "itmPurchasedDelete")
+                  Assert.Empty(Rows(Of ResellercontentEntity)(List))
+                  Dim Left As New ResellercontentCollection
+                  Left.GetMulti(Nothing)
+                  Assert.Equal({"report"}, Left.Cast(Of ResellercontentEntity)().Select(Function(c) c.Name))
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SkinChosenIsStoredAndTakenUpAtTheNextStart()
+        Dim Chosen As String = Nothing
+        RunUi(Sub(Main)
+                  Dim Skins As DevExpress.XtraBars.RibbonGalleryBarItem = Member(Main, "rgbiSkins")
+                  Dim Office As DevExpress.XtraBars.Ribbon.GalleryItem = Skins.Gallery.Groups(1).Items.First()
+                  Main.GetType().GetMethod("rgbiSkins_Gallery_ItemClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main, {Skins, New DevExpress.XtraBars.Ribbon.GalleryItemClickEventArgs(Skins.Gallery, Office)})
+                  Assert.Equal(Office.Caption, New AppinfoEntity("LookFeel").Propertyvalue)
+                  Chosen = Office.Caption
+                  Click(Main, "itmCloseApplication")
+                  Assert.False(Main.Visible)
+              End Sub)
+        RunUi(Sub(Main) Assert.Equal(Chosen, DevExpress.LookAndFeel.UserLookAndFeel.Default.SkinName))
+    End Sub
+
+    <Fact>
+    Public Sub BackupWritesTheDataFolderToAnArchive()
+        RunUi(Sub(Main)
+                  Dim Archive As String = Path.Combine(Folder, "..", Path.GetFileName(Folder) & ".zip")
+                  Answers.Enqueue(Sub(f) ChooseFile(f, Archive))
+                  Click(Main, "itmBackup")
+                  Using Zip As Compression.ZipArchive = Compression.ZipFile.OpenRead(Archive)
+                      Assert.Contains("ETIGERCONTENT.EZC", Zip.Entries.Select(Function(e) e.FullName))
+                  End Using
+                  File.Delete(Archive)
+              End Sub)
+    End Sub
+
+End Class
