@@ -44,7 +44,8 @@ Public Class DocumentEditorTests
     ''' </summary>
     Private Sub RunUi(ByVal Job As Action)
         Dim Failure As ExceptionDispatchInfo = Nothing
-        Dim T As New Thread(Sub()
+        Dim Done As New ManualResetEventSlim()
+        UiThread.Host.BeginInvoke(New MethodInvoker(Sub()
                                 Dim Answering As New System.Windows.Forms.Timer With {.Interval = 50}
                                 Dim Last As Form = Nothing
                                 AddHandler Answering.Tick, Sub()
@@ -64,15 +65,14 @@ Public Class DocumentEditorTests
                                 Catch ex As Exception
                                     Failure = ExceptionDispatchInfo.Capture(ex)
                                 Finally
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(w) w IsNot UiThread.Host).ToList()
                                         f.Close()
                                     Next
                                     Answering.Dispose()
+                                    Done.Set()
                                 End Try
-                            End Sub)
-        T.SetApartmentState(ApartmentState.STA)
-        T.Start()
-        Assert.True(T.Join(TimeSpan.FromMinutes(2)), "the window hung")
+                            End Sub))
+        Assert.True(Done.Wait(TimeSpan.FromMinutes(2)), "the window hung")
         If Failure IsNot Nothing Then Failure.Throw()
     End Sub
 

@@ -30,41 +30,13 @@ Public Class EContentMainTests
     End Sub
 
     ''' <summary>
-    ''' Mono's Windows Forms hands every background worker's report to the first UI thread of the
-    ''' process, so all windows of these tests live on one UI thread that keeps running and takes
-    ''' over that role.
-    ''' </summary>
-    Private Shared ReadOnly UiHost As Form = StartUiThread()
-
-    Private Shared Function StartUiThread() As Form
-        Dim Host As Form = Nothing
-        Dim Ready As New ManualResetEventSlim()
-        Dim T As New Thread(Sub()
-                                Host = New Form
-                                Dim Handle As IntPtr = Host.Handle
-                                ' Mono keeps that thread's control in a shared field: it is made anew on this thread.
-                                For Each F As FieldInfo In GetType(WindowsFormsSynchronizationContext).GetFields(BindingFlags.Static Or BindingFlags.NonPublic).Where(Function(x) x.FieldType Is GetType(Control))
-                                    Dim Marshal As New Control
-                                    Marshal.CreateControl()
-                                    F.SetValue(Nothing, Marshal)
-                                Next
-                                Ready.Set()
-                                Application.Run()
-                            End Sub) With {.IsBackground = True}
-        T.SetApartmentState(ApartmentState.STA)
-        T.Start()
-        Ready.Wait()
-        Return Host
-    End Function
-
-    ''' <summary>
     ''' Runs the job on the UI thread with a timer that answers each modal window (progress aside)
     ''' with the next queued answer; every window is closed afterwards.
     ''' </summary>
     Private Sub RunUi(ByVal Job As Action(Of frmEContentMain))
         Dim Failure As ExceptionDispatchInfo = Nothing
         Dim Done As New ManualResetEventSlim()
-        UiHost.BeginInvoke(New MethodInvoker(Sub()
+        UiThread.Host.BeginInvoke(New MethodInvoker(Sub()
                                                  Dim Answering As New System.Windows.Forms.Timer With {.Interval = 50}
                                                  Dim Last As Form = Nothing
                                                  AddHandler Answering.Tick, Sub()
@@ -85,7 +57,7 @@ Public Class EContentMainTests
                                                  Catch ex As Exception
                                                      Failure = ExceptionDispatchInfo.Capture(ex)
                                                  Finally
-                                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(w) w IsNot UiHost).ToList()
+                                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(w) w IsNot UiThread.Host).ToList()
                                                          f.Close()
                                                      Next
                                                      Answering.Dispose()

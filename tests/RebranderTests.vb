@@ -61,7 +61,7 @@ Public Class RebranderTests
         ' Only this thread's windows: other tests run windows of their own at the same time.
         Dim user As EventHandler = Sub(s, e)
                                        If Thread.CurrentThread IsNot me_ Then Return
-                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) Not x.InvokeRequired).ToArray()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso Not x.InvokeRequired).ToArray()
                                            If TypeOf f Is dlgActivation Then
                                                If typed IsNot Nothing Then f.Controls.Find("txtActivation", True)(0).Text = typed
                                                DirectCast(f.Controls.Find(button, True)(0), Button).PerformClick()
