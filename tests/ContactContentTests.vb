@@ -12,13 +12,11 @@ Imports Xunit
 ' on a data folder and database of the test's own, made as the program's start makes them; modal
 ' windows are answered as a user would answer them.
 Public Class ContactContentTests
+    Inherits WindowTests
     Implements IDisposable
 
     Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "contact-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly Answers As New Queue(Of Action(Of Form))
 
-    ' No FbConnection.ClearAllPools here: under Mono it can deadlock against the pool's cleanup
-    ' timer, so the tests' own connections are not pooled.
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
             Directory.Delete(Folder, True)
@@ -26,42 +24,16 @@ Public Class ContactContentTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Runs the job on an STA thread of its own with a timer that answers each modal window with
-    ''' the next queued answer; every window is closed afterwards.
-    ''' </summary>
-    Private Sub RunUi(ByVal Job As Action)
-        Dim Failure As ExceptionDispatchInfo = Nothing
-        Dim Done As New ManualResetEventSlim()
-        UiThread.Host.BeginInvoke(New MethodInvoker(Sub()
-                                Dim Answering As New System.Windows.Forms.Timer With {.Interval = 50}
-                                Dim Last As Form = Nothing
-                                AddHandler Answering.Tick, Sub()
-                                                               Dim Top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
-                                                               If Top Is Nothing OrElse Top Is Last OrElse Answers.Count = 0 Then Return
-                                                               Last = Top
-                                                               Answers.Dequeue()(Top)
-                                                           End Sub
-                                Answering.Start()
-                                Try
-                                    Database.DirectoryPath = Folder
-                                    Database.DataPath = Path.Combine(Folder, "ETIGERCONTENT.EZC")
-                                    Dim Data As New Database
-                                    EManager.HelperClasses.DbUtils.ActualConnectionString = Data.GetConnection & ";Pooling=false"
-                                    Assert.True(Data.SetupDatabase())
-                                    Job()
-                                Catch ex As Exception
-                                    Failure = ExceptionDispatchInfo.Capture(ex)
-                                Finally
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(w) w IsNot UiThread.Host).ToList()
-                                        f.Close()
-                                    Next
-                                    Answering.Dispose()
-                                    Done.Set()
-                                End Try
-                            End Sub))
-        Assert.True(Done.Wait(TimeSpan.FromMinutes(3)), "the window hung")
-        If Failure IsNot Nothing Then Failure.Throw()
+    ''' <summary>Runs the job on a database made as the program's start makes it.</summary>
+    Private Overloads Sub RunUi(ByVal Job As Action)
+        MyBase.RunUi(Sub()
+                         Database.DirectoryPath = Folder
+                         Database.DataPath = Path.Combine(Folder, "ETIGERCONTENT.EZC")
+                         Dim Data As New Database
+                         EManager.HelperClasses.DbUtils.ActualConnectionString = Data.GetConnection & ";Pooling=false"
+                         Assert.True(Data.SetupDatabase())
+                         Job()
+                     End Sub)
     End Sub
 
     Private Shared Function Opened(ByVal Window As Form) As Form
@@ -70,47 +42,13 @@ Public Class ContactContentTests
         Return Window
     End Function
 
-    Private Shared Sub Pump()
-        For i As Integer = 1 To 20
-            Application.DoEvents()
-            Thread.Sleep(10)
-        Next
-    End Sub
-
-    Private Shared Function Member(ByVal Owner As Object, ByVal Name As String) As Object
-        Return Owner.GetType().GetProperty(Name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Owner, Nothing)
-    End Function
-
-    ''' <summary>Clicks a ribbon or bar item of the window and lets the window work.</summary>
-    Private Shared Sub Click(ByVal Window As Form, ByVal Item As String)
-        GetType(DevExpress.XtraBars.BarItem).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Member(Window, Item), {Nothing})
-        Pump()
-    End Sub
-
-    Private Shared Function All(ByVal Parent As Control) As IEnumerable(Of Control)
-        Return Parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(All(c)))
-    End Function
-
-    Private Shared Sub Press(ByVal Window As Control, ByVal Caption As String)
-        All(Window).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = Caption).PerformClick()
-        Pump()
-    End Sub
-
     Private Shared Function Box(ByVal Window As Form, ByVal Name As String) As Control
         Return Window.Controls.Find(Name, True)(0)
     End Function
 
-    Private Shared Function Grid(ByVal Window As Form, ByVal View As String) As DataGridView
-        Return DirectCast(Member(Member(Window, View), "GridControl1"), DataGridView)
-    End Function
-
-    Private Shared Function Rows(ByVal Window As Form, ByVal View As String) As List(Of Object)
-        Return Grid(Window, View).Rows.Cast(Of DataGridViewRow)().Where(Function(r) Not r.IsNewRow).Select(Function(r) r.DataBoundItem).ToList()
-    End Function
-
     ''' <summary>Focuses and selects the row that shows the text in one of its cells.</summary>
     Private Shared Sub SelectRow(ByVal Window As Form, ByVal View As String, ByVal Text As String)
-        Dim G As DataGridView = Grid(Window, View)
+        Dim G As DataGridView = Grid(Member(Window, View))
         Dim Row As DataGridViewRow = G.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells.Cast(Of DataGridViewCell)().Any(Function(c) CStr(c.FormattedValue) = Text))
         G.CurrentCell = Row.Cells(0)
         G.ClearSelection()
@@ -120,15 +58,9 @@ Public Class ContactContentTests
     ''' <summary>Types into the first cell of the row, as a user editing the grid does.</summary>
     Private Shared Sub TypeInRow(ByVal Window As Form, ByVal View As String, ByVal Text As String, ByVal NewText As String)
         SelectRow(Window, View, Text)
-        Dim G As DataGridView = Grid(Window, View)
+        Dim G As DataGridView = Grid(Member(Window, View))
         G.BeginEdit(True)
         G.EditingControl.Text = NewText
-    End Sub
-
-    ''' <summary>Types the file name into a file dialog and presses its Open button.</summary>
-    Private Shared Sub ChooseFile(ByVal Window As Form, ByVal FileName As String)
-        Window.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
-        Window.AcceptButton.PerformClick()
     End Sub
 
     Private Shared Function Stored(Of T As SD.LLBLGen.Pro.ORMSupportClasses.EntityBase)(ByVal Collection As SD.LLBLGen.Pro.ORMSupportClasses.EntityCollectionBase(Of T)) As List(Of T)
@@ -210,7 +142,7 @@ Public Class ContactContentTests
                   Assert.Single(New ContactEntity(Contact.Id).Note)
                   Answers.Enqueue(Sub(f) Press(f, "Yes"))
                   Click(Editor, "itmDeleteNote")
-                  Assert.Empty(Rows(Editor, "UiNotes1"))
+                  Assert.Empty(Rows(Of Object)(Member(Editor, "UiNotes1")))
                   Assert.Empty(New ContactEntity(Contact.Id).Note)
 
                   Press(Editor, "Files")

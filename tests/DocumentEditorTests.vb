@@ -10,11 +10,11 @@ Imports Xunit
 ' The document editor (frmDocument) as the writer window opens it: a new EbookEntity on a data
 ' folder and database the test makes as Database does; its dialogs are answered as a user would.
 Public Class DocumentEditorTests
+    Inherits WindowTests
     Implements IDisposable
 
     Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "editor-" & Guid.NewGuid().ToString("N"))
     Private Shared ReadOnly Ready As Boolean = MakeData()
-    Private ReadOnly Answers As New Queue(Of Action(Of Form))
 
     Private Shared Function MakeData() As Boolean
         Return UseData().SetupDatabase()
@@ -39,51 +39,6 @@ Public Class DocumentEditorTests
     End Sub
 
     ''' <summary>
-    ''' Runs the job on an STA thread, as the program's main thread, with a timer that answers each
-    ''' modal window with the next queued answer.
-    ''' </summary>
-    Private Sub RunUi(ByVal Job As Action)
-        Dim Failure As ExceptionDispatchInfo = Nothing
-        Dim Done As New ManualResetEventSlim()
-        UiThread.Host.BeginInvoke(New MethodInvoker(Sub()
-                                Dim Answering As New System.Windows.Forms.Timer With {.Interval = 50}
-                                Dim Last As Form = Nothing
-                                AddHandler Answering.Tick, Sub()
-                                                               Dim Top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
-                                                               If Top Is Nothing OrElse Top Is Last OrElse Answers.Count = 0 Then Return
-                                                               Last = Top
-                                                               Try
-                                                                   Answers.Dequeue()(Top)
-                                                               Catch ex As Exception
-                                                                   If Failure Is Nothing Then Failure = ExceptionDispatchInfo.Capture(ex)
-                                                                   Top.Close()
-                                                               End Try
-                                                           End Sub
-                                Answering.Start()
-                                Try
-                                    Job()
-                                Catch ex As Exception
-                                    Failure = ExceptionDispatchInfo.Capture(ex)
-                                Finally
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(w) w IsNot UiThread.Host).ToList()
-                                        f.Close()
-                                    Next
-                                    Answering.Dispose()
-                                    Done.Set()
-                                End Try
-                            End Sub))
-        Assert.True(Done.Wait(TimeSpan.FromMinutes(2)), "the window hung")
-        If Failure IsNot Nothing Then Failure.Throw()
-    End Sub
-
-    Private Shared Sub Pump()
-        For i As Integer = 1 To 20
-            Application.DoEvents()
-            Thread.Sleep(10)
-        Next
-    End Sub
-
-    ''' <summary>
     ''' The editor as frmEWriterMain opens it, shown.
     ''' </summary>
     Private Shared Function Open(ByVal Document As DocumentEntity) As frmDocument
@@ -96,23 +51,6 @@ Public Class DocumentEditorTests
     Private Shared Function Editor(ByVal Window As frmDocument) As Control
         Return Window.Controls.Find("TextControl", True)(0)
     End Function
-
-    ''' <summary>
-    ''' Clicks a bar item of the window (raises its ItemClick as a click does) and lets the window work.
-    ''' </summary>
-    Private Shared Sub Click(ByVal Window As Form, ByVal Item As String)
-        Dim Target As Object = Window.GetType().GetProperty(Item, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Window, Nothing)
-        GetType(DevExpress.XtraBars.BarItem).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Target, New Object() {Nothing})
-        Pump()
-    End Sub
-
-    Private Shared Function All(ByVal Parent As Control) As IEnumerable(Of Control)
-        Return Parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(All(c)))
-    End Function
-
-    Private Shared Sub Press(ByVal Window As Control, ByVal Caption As String)
-        All(Window).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = Caption).PerformClick()
-    End Sub
 
     Private Shared Sub Fill(ByVal Window As Form, ByVal Field As String, ByVal Value As String)
         Window.Controls.Find(Field, True)(0).Text = Value

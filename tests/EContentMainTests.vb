@@ -13,15 +13,11 @@ Imports Xunit
 ' on a data folder and database of the test's own; its messages and dialogs are answered as a user
 ' would answer them.
 Public Class EContentMainTests
+    Inherits WindowTests
     Implements IDisposable
 
     Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "econtent-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly Answers As New Queue(Of Action(Of Form))
-    Private ReadOnly Seen As New List(Of String)
 
-    ''' <summary>
-    ''' The pools are left alone: clearing them can wait forever on the embedded engine here.
-    ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
             Directory.Delete(Folder, True)
@@ -29,97 +25,16 @@ Public Class EContentMainTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Runs the job on the UI thread with a timer that answers each modal window (progress aside)
-    ''' with the next queued answer; every window is closed afterwards.
-    ''' </summary>
-    Private Sub RunUi(ByVal Job As Action(Of frmEContentMain))
-        Dim Failure As ExceptionDispatchInfo = Nothing
-        Dim Done As New ManualResetEventSlim()
-        UiThread.Host.BeginInvoke(New MethodInvoker(Sub()
-                                                 Dim Answering As New System.Windows.Forms.Timer With {.Interval = 50}
-                                                 Dim Last As Form = Nothing
-                                                 AddHandler Answering.Tick, Sub()
-                                                                                Dim Top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not TypeOf f Is dlgProgress)
-                                                                                If Top Is Nothing OrElse Top Is Last OrElse Answers.Count = 0 Then Return
-                                                                                Last = Top
-                                                                                Seen.Add(Top.Text)
-                                                                                Answers.Dequeue()(Top)
-                                                                            End Sub
-                                                 Answering.Start()
-                                                 Try
-                                                     Database.DirectoryPath = Folder
-                                                     Database.DataPath = Path.Combine(Folder, "ETIGERCONTENT.EZC")
-                                                     Dim Main As New frmEContentMain
-                                                     Main.Show()
-                                                     Pump()
-                                                     Job(Main)
-                                                 Catch ex As Exception
-                                                     Failure = ExceptionDispatchInfo.Capture(ex)
-                                                 Finally
-                                                     For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(w) w IsNot UiThread.Host).ToList()
-                                                         f.Close()
-                                                     Next
-                                                     Answering.Dispose()
-                                                     Done.Set()
-                                                 End Try
-                                             End Sub))
-        Assert.True(Done.Wait(TimeSpan.FromMinutes(1)), "the window hung after: " & String.Join(", ", Seen))
-        If Failure IsNot Nothing Then Failure.Throw()
-    End Sub
-
-    Private Shared Sub Pump()
-        For i As Integer = 1 To 20
-            Application.DoEvents()
-            Thread.Sleep(10)
-        Next
-    End Sub
-
-    Private Shared Function Member(ByVal Owner As Object, ByVal Name As String) As Object
-        Dim Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
-        Dim P As PropertyInfo = Owner.GetType().GetProperty(Name, Flags)
-        Return If(P IsNot Nothing, P.GetValue(Owner, Nothing), Owner.GetType().GetField(Name, Flags).GetValue(Owner))
-    End Function
-
-    ''' <summary>
-    ''' Clicks a ribbon item of the window (or selects a ribbon page) and lets the window work.
-    ''' </summary>
-    Private Shared Sub Click(ByVal Window As Form, ByVal Item As String)
-        Dim Target As Object = Member(Window, Item)
-        If TypeOf Target Is DevExpress.XtraBars.Ribbon.RibbonPage Then
-            DirectCast(Member(Window, "RibbonControl"), DevExpress.XtraBars.Ribbon.RibbonControl).SelectedPage = Target
-        Else
-            GetType(DevExpress.XtraBars.BarItem).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Target, {Nothing})
-        End If
-        Pump()
-    End Sub
-
-    Private Shared Sub Press(ByVal Window As Form, ByVal Caption As String)
-        All(Window).OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = Caption).PerformClick()
-    End Sub
-
-    Private Shared Function All(ByVal Parent As Control) As IEnumerable(Of Control)
-        Return Parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(All(c)))
-    End Function
-
-    Private Shared Sub ChooseFile(ByVal Window As Form, ByVal FileName As String)
-        Window.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
-        Window.AcceptButton.PerformClick()
-    End Sub
-
-    Private Shared Function Grid(ByVal View As Control) As DataGridView
-        Return DirectCast(Member(View, "GridControl1"), DataGridView)
-    End Function
-
-    Private Shared Function Rows(Of T)(ByVal View As Control) As List(Of T)
-        Return Grid(View).Rows.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.DataBoundItem, T)).ToList()
-    End Function
-
-    Private Shared Sub SelectRows(ByVal View As Control, ByVal ParamArray Indexes() As Integer)
-        Grid(View).CurrentCell = Grid(View).Rows(Indexes(0)).Cells(0)
-        For Each i As Integer In Indexes
-            Grid(View).Rows(i).Selected = True
-        Next
+    ''' <summary>The main window as the program's start makes it, on this test's data folder.</summary>
+    Private Overloads Sub RunUi(ByVal Job As Action(Of frmEContentMain))
+        MyBase.RunUi(Sub()
+                         Database.DirectoryPath = Folder
+                         Database.DataPath = Path.Combine(Folder, "ETIGERCONTENT.EZC")
+                         Dim Main As New frmEContentMain
+                         Main.Show()
+                         Pump()
+                         Job(Main)
+                     End Sub)
     End Sub
 
     Private Shared Function Front(ByVal Main As frmEContentMain) As Control

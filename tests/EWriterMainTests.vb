@@ -12,11 +12,10 @@ Imports Xunit
 ' The writer window's jobs, clicked through frmEWriterMain built as eWriterPro.Main builds it, on a
 ' data folder and database of the test's own; its messages and dialogs are answered as a user would.
 Public Class EWriterMainTests
+    Inherits WindowTests
     Implements IDisposable
 
     Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "ewriter-" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly Answers As New Queue(Of Action(Of Form))
-    Private ReadOnly Seen As New List(Of String)
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Try
@@ -28,38 +27,8 @@ Public Class EWriterMainTests
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Runs the job on the tests' UI thread, as the program's main thread, with a timer that
-    ''' answers each modal window (progress aside) with the next queued answer.
-    ''' </summary>
-    Private Sub RunUi(ByVal Job As Action(Of frmEWriterMain))
-        Dim Failure As ExceptionDispatchInfo = Nothing
-        Dim Done As New ManualResetEventSlim()
-        UiThread.Host.BeginInvoke(New MethodInvoker(Sub()
-                                                        Dim Answering As New System.Windows.Forms.Timer With {.Interval = 50}
-                                                        Dim Last As Form = Nothing
-                                                        AddHandler Answering.Tick, Sub()
-                                                                                       Dim Top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not TypeOf f Is dlgProgress)
-                                                                                       If Top Is Nothing OrElse Top Is Last OrElse Answers.Count = 0 Then Return
-                                                                                       Last = Top
-                                                                                       Seen.Add(Top.Text)
-                                                                                       Answers.Dequeue()(Top)
-                                                                                   End Sub
-                                                        Answering.Start()
-                                                        Try
-                                                            Job(OpenMain())
-                                                        Catch ex As Exception
-                                                            Failure = ExceptionDispatchInfo.Capture(ex)
-                                                        Finally
-                                                            For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(w) w IsNot UiThread.Host).ToList()
-                                                                f.Close()
-                                                            Next
-                                                            Answering.Dispose()
-                                                            Done.Set()
-                                                        End Try
-                                                    End Sub))
-        Assert.True(Done.Wait(TimeSpan.FromMinutes(2)), "the window hung after: " & String.Join(", ", Seen))
-        If Failure IsNot Nothing Then Failure.Throw()
+    Private Overloads Sub RunUi(ByVal Job As Action(Of frmEWriterMain))
+        MyBase.RunUi(Sub() Job(OpenMain()))
     End Sub
 
     ''' <summary>
@@ -79,61 +48,6 @@ Public Class EWriterMainTests
         Return Main
     End Function
 
-    Private Shared Sub Pump()
-        For i As Integer = 1 To 20
-            Application.DoEvents()
-            Thread.Sleep(10)
-        Next
-    End Sub
-
-    Private Shared Function Member(ByVal Owner As Object, ByVal Name As String) As Object
-        Return Owner.GetType().GetProperty(Name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Owner, Nothing)
-    End Function
-
-    ''' <summary>
-    ''' Clicks a ribbon item of the window (or selects a ribbon page) and lets the window work.
-    ''' </summary>
-    Private Shared Sub Click(ByVal Window As Form, ByVal Item As String)
-        Dim Target As Object = Member(Window, Item)
-        If TypeOf Target Is DevExpress.XtraBars.Ribbon.RibbonPage Then
-            DirectCast(Member(Window, "RibbonControl"), DevExpress.XtraBars.Ribbon.RibbonControl).SelectedPage = Target
-        Else
-            ' The item's ItemClick, as its ribbon button raises it.
-            Dim Handler As [Delegate] = GetType(DevExpress.XtraBars.BarItem).GetField("ItemClickEvent", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Target)
-            Handler.DynamicInvoke(Target, New DevExpress.XtraBars.ItemClickEventArgs(Target, Nothing))
-        End If
-        Pump()
-    End Sub
-
-    Private Shared Function All(ByVal Parent As Control) As IEnumerable(Of Control)
-        Return Parent.Controls.Cast(Of Control)().SelectMany(Function(c) {c}.Concat(All(c)))
-    End Function
-
-    Private Shared Sub Press(ByVal Window As Form, ByVal Caption As String)
-        All(Window).OfType(Of Button)().First(Function(b) String.Equals(b.Text.Replace("&", ""), Caption, StringComparison.OrdinalIgnoreCase)).PerformClick()
-    End Sub
-
-    ''' <summary>
-    ''' Types the file name into a file dialog and presses its Save/Open button.
-    ''' </summary>
-    Private Shared Sub ChooseFile(ByVal Window As Form, ByVal FileName As String)
-        Window.Controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
-        Window.AcceptButton.PerformClick()
-    End Sub
-
-    Private Shared Function Grid(ByVal View As Control) As DataGridView
-        Return DirectCast(Member(View, "GridControl1"), DataGridView)
-    End Function
-
-    Private Shared Function Rows(ByVal View As Control) As List(Of Object)
-        Return Grid(View).Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.DataBoundItem).ToList()
-    End Function
-
-    Private Shared Sub SelectRow(ByVal View As Control, ByVal Index As Integer)
-        Grid(View).CurrentCell = Grid(View).Rows(Index).Cells(0)
-        Grid(View).Rows(Index).Selected = True
-    End Sub
-
     Private Shared Function Saved(ByVal Name As String, ByVal Type As DocumentTypes) As DocumentEntity
         Dim Document As DocumentEntity = If(Type = DocumentTypes.Ebook, New EbookEntity, CType(New ArticleEntity, DocumentEntity))
         Document.Name = Name
@@ -148,9 +62,9 @@ Public Class EWriterMainTests
                   Saved("Ebook one", DocumentTypes.Ebook)
                   Saved("Article one", DocumentTypes.Article)
                   Click(Main, "rbpEbook")
-                  Assert.Equal({"Ebook one"}, Rows(Member(Main, "uiEbooks")).Select(Function(d) CType(d, DocumentEntity).Name))
+                  Assert.Equal({"Ebook one"}, Rows(Of Object)(Member(Main, "uiEbooks")).Select(Function(d) CType(d, DocumentEntity).Name))
                   Click(Main, "rbpArticles")
-                  Assert.Equal({"Article one"}, Rows(Member(Main, "uiArticles")).Select(Function(d) CType(d, DocumentEntity).Name))
+                  Assert.Equal({"Article one"}, Rows(Of Object)(Member(Main, "uiArticles")).Select(Function(d) CType(d, DocumentEntity).Name))
               End Sub)
     End Sub
 
@@ -168,21 +82,21 @@ Public Class EWriterMainTests
                                   End Sub)
                   Click(Editor, "itmSave")
                   Editor.Close()
-                  Dim Book As DocumentEntity = Rows(List).Cast(Of DocumentEntity)().Single()
+                  Dim Book As DocumentEntity = Rows(Of Object)(List).Cast(Of DocumentEntity)().Single()
                   Assert.Equal("My book", Book.Name)
                   Dim BookFile As String = Database.DirectoryPath & "\" & Book.Id
                   Assert.True(File.Exists(BookFile))
 
-                  SelectRow(List, 0)
+                  SelectRows(List, 0)
                   Click(Main, "itmOpenEbook")
                   Editor = Application.OpenForms.OfType(Of frmDocument)().Single()
                   Assert.Contains("Chapter one", Editor.Controls.Find("TextControl", True)(0).Text)
                   Editor.Close()
 
-                  SelectRow(List, 0)
+                  SelectRows(List, 0)
                   Answers.Enqueue(Sub(f) Press(f, "Yes"))
                   Click(Main, "itmDeleteEbook")
-                  Assert.Empty(Rows(List))
+                  Assert.Empty(Rows(Of Object)(List))
                   Assert.Equal(0, DocumentEntity.GetEbooks().Count)
                   Assert.False(File.Exists(BookFile))
               End Sub)
@@ -211,19 +125,19 @@ Public Class EWriterMainTests
                   Dim WorkDay As Integer = If(Date.Today.DayOfWeek = DayOfWeek.Saturday OrElse Date.Today.DayOfWeek = DayOfWeek.Sunday, 0, 1)
                   For Each View In {Tuple.Create("itmDayReminder", 1), Tuple.Create("itmReminderWeek", 1), Tuple.Create("itmReminderWorkWeek", WorkDay), Tuple.Create("itmReminderMonth", 1)}
                       Click(Main, View.Item1)
-                      Assert.Equal(View.Item2, Rows(Schedule).Count)
+                      Assert.Equal(View.Item2, Rows(Of Object)(Schedule).Count)
                   Next
 
                   Click(Main, "itmDayReminder")
-                  CType(Rows(Schedule)(0), ReminderEntity).Location = "Office"
+                  CType(Rows(Of Object)(Schedule)(0), ReminderEntity).Location = "Office"
                   Click(Main, "itmReminderSave")
-                  Dim Reminder As ReminderEntity = CType(Rows(Schedule)(0), ReminderEntity)
+                  Dim Reminder As ReminderEntity = CType(Rows(Of Object)(Schedule)(0), ReminderEntity)
                   Assert.Equal("Office", New ReminderEntity(Reminder.Id).Location)
 
-                  SelectRow(Schedule, 0)
+                  SelectRows(Schedule, 0)
                   Answers.Enqueue(Sub(f) Press(f, "Yes"))
                   Click(Main, "itmDeleteReminder")
-                  Assert.Empty(Rows(Schedule))
+                  Assert.Empty(Rows(Of Object)(Schedule))
                   Fetched.GetMulti(Nothing)
                   Assert.Equal(1, Fetched.Count)
               End Sub)
