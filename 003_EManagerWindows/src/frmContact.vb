@@ -119,9 +119,6 @@ Public Class frmContact
       ' runs on it. SetDelete must have been called first, because DeleteContact is only assigned
       ' there.
       DeleteContact.Invoke(Contact)
-      ' Its notes and attached files go first: their rows refer to the contact.
-      Contact.Note.ToList().ForEach(Sub(n) n.Delete())
-      Contact.Fileattach.ToList().ForEach(Sub(f) f.Delete())
       Contact.Delete()
       Me.Close()
     End If

@@ -83,8 +83,7 @@ Public Class frmContent
                     System.IO.File.Delete(Database.DirectoryPath & "\" & Content.Id)
                 End If
                 ' The file is removed before the record. If this delete throws, the record stays
-                ' but its file is already gone. Its rights go first: their rows refer to it.
-                Content.Documentuse.ToList().ForEach(Sub(r) r.Delete())
+                ' but its file is already gone.
                 Content.Delete()
                 Me.Close()
             Catch ex As Exception
