@@ -59,8 +59,6 @@ Namespace C1.Win.C1Spell
         Public Event Complete(ByVal sender As Object, ByVal e As CompleteEventArgs)
         Public Event DialogAction(ByVal sender As Object, ByVal e As DialogActionEventArgs)
 
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal container As IContainer)
             container.Add(Me)
         End Sub
@@ -101,15 +99,14 @@ Namespace C1.Win.C1Spell
         End Sub
 
         ''' <summary>
-        ''' Checks every word of Text (letters and apostrophes; words with digits and RTF control
-        ''' words after a backslash are passed over). For each unknown word BadWord is raised; with
+        ''' Checks every word of the plain Text (letters and apostrophes; words with digits are
+        ''' passed over). For each unknown word BadWord is raised; with
         ''' a dialog the user picks an action, DialogAction is raised, and a change raises Changed.
         ''' Complete ends the run. Returns the number of bad words found.
         ''' </summary>
         Public Function CheckString(ByVal Text As String, ByVal Dialog As BadWordDialogEnum) As Integer
-            Dim shift As Integer, count As Integer, cancelled As Boolean, skip As List(Of Point) = RtfSkips(Text)
-            For Each m As Match In Regex.Matches(Text, "(?<![\\\w])[A-Za-z][A-Za-z']*(?![\w])")
-                If skip.Any(Function(g) m.Index >= g.X AndAlso m.Index < g.Y) Then Continue For
+            Dim shift As Integer, count As Integer, cancelled As Boolean
+            For Each m As Match In Regex.Matches(Text, "(?<!\w)[A-Za-z][A-Za-z']*(?!\w)")
                 Dim w As String = m.Value.TrimEnd("'"c)
                 If IsCorrect(w) Then Continue For
                 ' A Change All has already been carried out by the Changed handler for every copy.
@@ -144,26 +141,6 @@ Namespace C1.Win.C1Spell
             Next
             RaiseEvent Complete(Me, New CompleteEventArgs(cancelled))
             Return count
-        End Function
-
-        ''' <summary>In RTF, the groups that hold no text of the document (font and colour tables, fields' codes, pictures ...).</summary>
-        Private Shared Function RtfSkips(ByVal t As String) As List(Of Point)
-            Dim r As New List(Of Point)
-            If Not t.StartsWith("{\rtf") Then Return r
-            For Each m As Match In Regex.Matches(t, "\{\\(\*|fonttbl|colortbl|stylesheet|info|pict|fldinst)")
-                If r.Count > 0 AndAlso m.Index < r.Last().Y Then Continue For
-                Dim depth As Integer = 0, e As Integer = m.Index
-                Do
-                    Select Case t(e)
-                        Case "\"c : e += 1
-                        Case "{"c : depth += 1
-                        Case "}"c : depth -= 1
-                    End Select
-                    e += 1
-                Loop While depth > 0 AndAlso e < t.Length
-                r.Add(New Point(m.Index, e))
-            Next
-            Return r
         End Function
     End Class
 
@@ -211,8 +188,6 @@ Namespace C1.Win.C1Thesaurus
     ''' <summary>Holds the thesaurus file the form names; the project looks nothing up in it.</summary>
     Public Class C1Thesaurus
         Inherits Component
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal container As IContainer)
             container.Add(Me)
         End Sub

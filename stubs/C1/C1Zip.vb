@@ -7,7 +7,6 @@ Imports System.IO.Compression
 Namespace C1.C1Zip
 
     Public Class C1ZipFile
-        Private fPath As String
         Private fEntries As C1ZipEntryCollection
 
         ''' <summary>Makes a new, empty archive at Path (an existing file is replaced).</summary>
@@ -18,7 +17,6 @@ Namespace C1.C1Zip
         End Sub
 
         Public Sub Open(ByVal Path As String)
-            fPath = Path
             fEntries = New C1ZipEntryCollection(Path)
         End Sub
 

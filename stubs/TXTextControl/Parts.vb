@@ -28,12 +28,6 @@ Namespace TXTextControl
             Me.Owner = owner
         End Sub
 
-        Public ReadOnly Property Count As Integer
-            Get
-                Return Owner.PartsOf(Of T)().Count
-            End Get
-        End Property
-
         Public Function GetItem() As T
             Return Owner.CurrentOf(Of T)()
         End Function
@@ -41,7 +35,7 @@ Namespace TXTextControl
         ''' <summary>Takes the part out of the document together with its text.</summary>
         Public Function Remove(ByVal item As T) As Boolean
             If Owner.SpanOf(item) Is Nothing Then Return False
-            Owner.Remove(item, True)
+            Owner.Remove(item)
             Return True
         End Function
 

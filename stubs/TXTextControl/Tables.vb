@@ -77,7 +77,7 @@ Namespace TXTextControl
         Friend Sub SetGrid(ByVal g As List(Of List(Of String)))
             Dim sp = Doc.SpanOf(Me)
             If g.Count = 0 OrElse g.All(Function(r) r.Count = 0) Then
-                Doc.Remove(Me, True)
+                Doc.Remove(Me)
             Else
                 ' The input position stays in the same cell (or the nearest one left).
                 Dim cur As Point = Current()

@@ -77,7 +77,7 @@ Namespace TXTextControl
                 Return fZoom
             End Get
             Set(ByVal value As Integer)
-                fZoom = Math.Max(10, Math.Min(400, value))
+                fZoom = value
                 MyBase.ZoomFactor = fZoom / 100.0F
                 ApplyView()
             End Set
@@ -210,11 +210,12 @@ Namespace TXTextControl
             Return If(sp Is Nothing, Nothing, CType(sp.Owner, T))
         End Function
 
-        Friend Sub Remove(ByVal obj As Object, ByVal removeText As Boolean)
+        ''' <summary>Takes the held object out of the document together with its text.</summary>
+        Friend Sub Remove(ByVal obj As Object)
             Dim sp As Span = SpanOf(obj)
             If sp Is Nothing Then Return
             Spans.Remove(sp)
-            If removeText Then ReplaceText(sp.Pos, sp.Len, "")
+            ReplaceText(sp.Pos, sp.Len, "")
         End Sub
 
         ''' <summary>Finds text from start and selects it; returns its position or -1.</summary>
@@ -236,14 +237,9 @@ Namespace TXTextControl
 
 #Region "Load and save"
         Public Overloads Sub Load(ByVal path As String, ByVal type As StreamType)
-            Load(File.ReadAllText(path), CType(CInt(type), StringStreamType))
-        End Sub
-
-        Public Overloads Sub Load(ByVal data As String, ByVal type As StringStreamType)
-            Dim body As String = data
-            If type = StringStreamType.RichTextFormat Then body = HeadersAndFooters.ReadRtf(data)
+            Dim body As String = File.ReadAllText(path)
             Spans.Clear()
-            If type = StringStreamType.RichTextFormat Then Rtf = body Else Text = body
+            If type = StreamType.RichTextFormat Then Rtf = HeadersAndFooters.ReadRtf(body) Else Text = body
             SelectionStart = 0
         End Sub
 
