@@ -4,7 +4,8 @@ Imports SD.LLBLGen.Pro.ORMSupportClasses
 
 ''' <summary>
 ''' Row work shared by the list controls (uiNotes, uiFileList, uiContactType, uiResellRight,
-''' UiProjects, uiPurchasedRights), each a grid bound to an entity collection.
+''' UiProjects, uiPurchasedRights, uiNiches, uiContacts, uiPurchasedContent, uiDocumentList,
+''' uiReminders), each a grid bound to an entity collection.
 ''' </summary>
 Friend Module GridRows
 

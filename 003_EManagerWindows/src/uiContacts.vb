@@ -1,4 +1,3 @@
-Imports DevExpress.XtraEditors
 Imports EManager.EntityClasses
 
 ''' <summary>
@@ -28,10 +27,7 @@ Public Class uiContacts
     ''' </summary>
     Public ReadOnly Property SelectedContact() As ContactEntity
         Get
-            If GridView1.SelectedRowsCount > 0 Then
-                Return DirectCast(GridView1.GetRow(GridView1.FocusedRowHandle), ContactEntity)
-            End If
-            Return Nothing
+            Return GridRows.Focused(Of ContactEntity)(GridView1)
         End Get
     End Property
 
@@ -39,18 +35,8 @@ Public Class uiContacts
     ''' Asks first, then deletes every selected contact.
     ''' </summary>
     Public Sub DeleteSelected()
-        If GridView1.SelectedRowsCount = 0 Then Exit Sub
-        If XtraMessageBox.Show(Me, "Are you sure you want to delete the Selected Contacts?", "Delete Confirm", MessageBoxButtons.YesNo) <> DialogResult.Yes Then Exit Sub
-        ' Entities are copied out first, because removing rows shifts the grid's row handles.
-        Dim Selected As List(Of ContactEntity) = GridView1.GetSelectedRows().Select(Function(h) DirectCast(GridView1.GetRow(h), ContactEntity)).ToList()
-        Try
-            For Each Contact As ContactEntity In Selected
-                If Not Contact.IsNew Then Contact.Delete()
-                RemoveRow(Contact)
-            Next
-        Catch ex As Exception
-            XtraMessageBox.Show(ex.ToString, "Deletion Error")
-        End Try
+        GridRows.DeleteSelected(Me, GridView1, Contacts, "Contacts")
+        ContactList = Contacts
     End Sub
 
     Public Sub RemoveRow(ByVal Contact As ContactEntity)

@@ -28,10 +28,7 @@ Public Class uiDocumentList
     ''' </summary>
     Public ReadOnly Property SelectedDocument() As DocumentEntity
         Get
-            If GridView1.SelectedRowsCount > 0 Then
-                Return DirectCast(GridView1.GetRow(GridView1.FocusedRowHandle), DocumentEntity)
-            End If
-            Return Nothing
+            Return GridRows.Focused(Of DocumentEntity)(GridView1)
         End Get
     End Property
 

@@ -1,4 +1,3 @@
-Imports DevExpress.XtraEditors
 Imports EManager.EntityClasses
 
 ''' <summary>
@@ -23,10 +22,7 @@ Public Class uiNiches
     ''' </summary>
     Public ReadOnly Property SelectedNiche() As NicheEntity
         Get
-            If GridView1.SelectedRowsCount > 0 Then
-                Return DirectCast(GridView1.GetRow(GridView1.FocusedRowHandle), NicheEntity)
-            End If
-            Return Nothing
+            Return GridRows.Focused(Of NicheEntity)(GridView1)
         End Get
     End Property
 
@@ -40,24 +36,7 @@ Public Class uiNiches
     End Sub
 
     Public Sub DeleteSelected()
-        If GridView1.SelectedRowsCount = 0 Then Exit Sub
-        If XtraMessageBox.Show(Me, "Are you sure you want to delete the Selected Niches?", "Delete Confirm", MessageBoxButtons.YesNo) = DialogResult.Yes Then
-            ' Entities are copied out first, because removing rows shifts the grid's row handles.
-            Dim deleteNiches As New CollectionClasses.NicheCollection
-            deleteNiches.DoNotPerformAddIfPresent = True
-            Try
-                For i As Integer = 0 To GridView1.SelectedRowsCount - 1
-                    deleteNiches.Add(DirectCast(GridView1.GetRow(GridView1.GetSelectedRows()(i)), NicheEntity))
-                Next
-                For Each niche As NicheEntity In deleteNiches
-                    niche.Delete()
-                    Niches.Remove(niche)
-                Next
-                GridView1.DeleteSelectedRows()
-            Catch ex As Exception
-                XtraMessageBox.Show(ex.ToString, "Deletion Error")
-            End Try
-        End If
+        GridRows.DeleteSelected(Me, GridView1, Niches, "Niches")
     End Sub
 
     Public Sub GetNiche()

@@ -42,10 +42,7 @@ Public Class uiPurchasedContent
     ''' </summary>
     Public ReadOnly Property SelectedContent() As ResellercontentEntity
         Get
-            If GridView1.SelectedRowsCount > 0 Then
-                Return DirectCast(GridView1.GetRow(GridView1.FocusedRowHandle), ResellercontentEntity)
-            End If
-            Return Nothing
+            Return GridRows.Focused(Of ResellercontentEntity)(GridView1)
         End Get
     End Property
 
@@ -187,12 +184,7 @@ Public Class uiPurchasedContent
     ''' Saves the edits made in the grid, the cell being edited included.
     ''' </summary>
     Public Sub SaveAll()
-        Try
-            GridView1.UpdateCurrentRow()
-            Everything.SaveMulti()
-        Catch ex As Exception
-            XtraMessageBox.Show(ex.ToString, "Save Error")
-        End Try
+        GridRows.SaveAll(GridView1, Everything)
     End Sub
 
     ''' <summary>

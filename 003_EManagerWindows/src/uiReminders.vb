@@ -64,11 +64,6 @@ Public Class uiReminders
         ShowRange(RangeStart, RangeEnd, RangeCaption)
     End Sub
 
-    Private Function SelectedReminder() As ReminderEntity
-        If GridView1.SelectedRowsCount = 0 Then Return Nothing
-        Return DirectCast(GridView1.GetRow(GridView1.FocusedRowHandle), ReminderEntity)
-    End Function
-
     ''' <summary>
     ''' A new reminder starts at the next full hour and lasts an hour.
     ''' </summary>
@@ -83,23 +78,12 @@ Public Class uiReminders
     End Sub
 
     Public Sub OpenReminder()
-        Dim Reminder As ReminderEntity = SelectedReminder()
+        Dim Reminder As ReminderEntity = GridRows.Focused(Of ReminderEntity)(GridView1)
         If Reminder IsNot Nothing AndAlso EditReminder(Reminder) Then Reshow()
     End Sub
 
     Public Sub DeleteReminders()
-        If GridView1.SelectedRowsCount = 0 Then Exit Sub
-        If XtraMessageBox.Show(Me, "Are you sure you want to delete the Selected Reminders?", "Delete Confirm", MessageBoxButtons.YesNo) <> DialogResult.Yes Then Exit Sub
-        ' Entities are copied out first, because removing rows shifts the grid's row handles.
-        Dim Selected As List(Of ReminderEntity) = GridView1.GetSelectedRows().Select(Function(h) DirectCast(GridView1.GetRow(h), ReminderEntity)).ToList()
-        Try
-            For Each Reminder As ReminderEntity In Selected
-                If Not Reminder.IsNew Then Reminder.Delete()
-                Reminders.Remove(Reminder)
-            Next
-        Catch ex As Exception
-            XtraMessageBox.Show(ex.ToString, "Deletion Error")
-        End Try
+        GridRows.DeleteSelected(Me, GridView1, Reminders, "Reminders")
         Reshow()
     End Sub
 
@@ -107,17 +91,13 @@ Public Class uiReminders
     ''' Saves the edits made in the grid, the cell being edited included.
     ''' </summary>
     Public Sub SaveChanges()
-        Try
-            GridView1.UpdateCurrentRow()
-            Reminders.SaveMulti()
-        Catch ex As Exception
-            XtraMessageBox.Show(ex.ToString, "Save Error")
-        End Try
+        GridRows.SaveAll(GridView1, Reminders)
         Reshow()
     End Sub
 
     ''' <summary>
     ''' Shows the reminder in a small form; OK copies the fields back and saves the reminder.
+    ''' True when it was saved.
     ''' </summary>
     Private Function EditReminder(ByVal Reminder As ReminderEntity) As Boolean
         Dim Pattern As Globalization.DateTimeFormatInfo = Globalization.CultureInfo.CurrentCulture.DateTimeFormat
@@ -126,29 +106,17 @@ Public Class uiReminders
         Dim Starts As New DateTimePicker With {.Format = DateTimePickerFormat.Custom, .CustomFormat = Pattern.ShortDatePattern & " " & Pattern.ShortTimePattern, .Value = Reminder.Startdate}
         Dim Ends As New DateTimePicker With {.Format = DateTimePickerFormat.Custom, .CustomFormat = Starts.CustomFormat, .Value = Reminder.Enddate}
         Dim Description As New TextBox With {.Text = Reminder.Description, .Multiline = True}
-        Dim OK As New Button With {.Text = "OK", .DialogResult = DialogResult.OK, .Location = New Point(210, 215)}
-        Dim Cancel As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel, .Location = New Point(295, 215)}
-        Using Form As New Form With {.Text = "Reminder", .FormBorderStyle = FormBorderStyle.FixedDialog, .MinimizeBox = False, .MaximizeBox = False, .ShowInTaskbar = False, .StartPosition = FormStartPosition.CenterParent, .ClientSize = New Size(380, 250), .AcceptButton = OK, .CancelButton = Cancel}
-            Dim Fields() As Control = {Subject, Place, Starts, Ends, Description}
-            Dim Captions() As String = {"Subject", "Location", "Start", "End", "Description"}
-            For i As Integer = 0 To Fields.Length - 1
-                Form.Controls.Add(New Label With {.Text = Captions(i), .Location = New Point(10, 13 + i * 30), .AutoSize = True})
-                Fields(i).Name = Captions(i)
-                Fields(i).SetBounds(90, 10 + i * 30, 280, If(i = 4, 75, 20))
-                Form.Controls.Add(Fields(i))
-            Next
-            Form.Controls.AddRange(New Control() {OK, Cancel})
-            If Form.ShowDialog(Me) <> DialogResult.OK Then Return False
-            Reminder.Subject = Subject.Text
-            Reminder.Location = Place.Text
-            Reminder.Startdate = Starts.Value
-            Reminder.Enddate = Ends.Value
-            Reminder.Description = Description.Text
-        End Using
+        If Not dlgFields.Ask(Me, "Reminder", {"Subject", "Location", "Start", "End", "Description"}, {Subject, Place, Starts, Ends, Description}) Then Return False
+        Reminder.Subject = Subject.Text
+        Reminder.Location = Place.Text
+        Reminder.Startdate = Starts.Value
+        Reminder.Enddate = Ends.Value
+        Reminder.Description = Description.Text
         Try
             Reminder.Save()
         Catch ex As Exception
             XtraMessageBox.Show(ex.ToString, "Save Error")
+            Return False
         End Try
         Return True
     End Function
