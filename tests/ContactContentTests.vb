@@ -1,7 +1,4 @@
 Imports System.IO
-Imports System.Reflection
-Imports System.Runtime.ExceptionServices
-Imports System.Threading
 Imports System.Windows.Forms
 Imports EManager.EntityClasses
 Imports EManager.CollectionClasses
@@ -13,16 +10,6 @@ Imports Xunit
 ' windows are answered as a user would answer them.
 Public Class ContactContentTests
     Inherits WindowTests
-    Implements IDisposable
-
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "contact-" & Guid.NewGuid().ToString("N"))
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Directory.Delete(Folder, True)
-        Catch
-        End Try
-    End Sub
 
     ''' <summary>Runs the job on a database made as the program's start makes it.</summary>
     Private Overloads Sub RunUi(ByVal Job As Action)

@@ -1,7 +1,4 @@
 Imports System.IO
-Imports System.Reflection
-Imports System.Runtime.ExceptionServices
-Imports System.Threading
 Imports System.Windows.Forms
 Imports EManager.EntityClasses
 Imports EManager.Windows
@@ -11,9 +8,8 @@ Imports Xunit
 ' folder and database the test makes as Database does; its dialogs are answered as a user would.
 Public Class DocumentEditorTests
     Inherits WindowTests
-    Implements IDisposable
 
-    Private Shared ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "editor-" & Guid.NewGuid().ToString("N"))
+    Private Shared Shadows ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "editor-" & Guid.NewGuid().ToString("N"))
     Private Shared ReadOnly Ready As Boolean = MakeData()
 
     Private Shared Function MakeData() As Boolean
@@ -34,7 +30,8 @@ Public Class DocumentEditorTests
         UseData()
     End Sub
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    ''' <summary>The class's data folder stays for its other tests; every queued answer was used.</summary>
+    Public Overrides Sub Dispose()
         Assert.Empty(Answers)
     End Sub
 
@@ -54,16 +51,6 @@ Public Class DocumentEditorTests
 
     Private Shared Sub Fill(ByVal Window As Form, ByVal Field As String, ByVal Value As String)
         Window.Controls.Find(Field, True)(0).Text = Value
-    End Sub
-
-    ''' <summary>
-    ''' Answers dlgDocumentName with the given name and OK, leaving its other fields as shown.
-    ''' </summary>
-    Private Sub AnswerName(ByVal Name As String)
-        Answers.Enqueue(Sub(f)
-                            Fill(f, "txtName", Name)
-                            Press(f, "Ok")
-                        End Sub)
     End Sub
 
     Private Shared Function FileOf(ByVal Document As DocumentEntity) As String

@@ -1,7 +1,5 @@
 Imports System.IO
 Imports System.Reflection
-Imports System.Runtime.ExceptionServices
-Imports System.Threading
 Imports System.Windows.Forms
 Imports EManager
 Imports EManager.EntityClasses
@@ -14,16 +12,6 @@ Imports Xunit
 ' would answer them.
 Public Class EContentMainTests
     Inherits WindowTests
-    Implements IDisposable
-
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "econtent-" & Guid.NewGuid().ToString("N"))
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Directory.Delete(Folder, True)
-        Catch
-        End Try
-    End Sub
 
     ''' <summary>The main window as the program's start makes it, on this test's data folder.</summary>
     Private Overloads Sub RunUi(ByVal Job As Action(Of frmEContentMain))
@@ -39,12 +27,6 @@ Public Class EContentMainTests
 
     Private Shared Function Front(ByVal Main As frmEContentMain) As Control
         Return DirectCast(Member(Main, "ClientPanel"), Control).Controls(0)
-    End Function
-
-    Private Shared Function Saved(Of T As DocumentEntity)(ByVal Document As T, ByVal Name As String) As T
-        Document.Name = Name
-        Document.Save()
-        Return Document
     End Function
 
     <Fact>

@@ -1,8 +1,5 @@
 Imports System.IO
 Imports System.IO.Compression
-Imports System.Reflection
-Imports System.Runtime.ExceptionServices
-Imports System.Threading
 Imports System.Windows.Forms
 Imports EManager
 Imports EManager.EntityClasses
@@ -13,19 +10,6 @@ Imports Xunit
 ' data folder and database of the test's own; its messages and dialogs are answered as a user would.
 Public Class EWriterMainTests
     Inherits WindowTests
-    Implements IDisposable
-
-    Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "ewriter-" & Guid.NewGuid().ToString("N"))
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Directory.Delete(Folder, True)
-            For Each Archive As String In Directory.GetFiles(Path.GetTempPath(), Path.GetFileName(Folder) & ".*")
-                File.Delete(Archive)
-            Next
-        Catch
-        End Try
-    End Sub
 
     Private Overloads Sub RunUi(ByVal Job As Action(Of frmEWriterMain))
         MyBase.RunUi(Sub() Job(OpenMain()))
@@ -48,19 +32,12 @@ Public Class EWriterMainTests
         Return Main
     End Function
 
-    Private Shared Function Saved(ByVal Name As String, ByVal Type As DocumentTypes) As DocumentEntity
-        Dim Document As DocumentEntity = If(Type = DocumentTypes.Ebook, New EbookEntity, CType(New ArticleEntity, DocumentEntity))
-        Document.Name = Name
-        Document.Save()
-        Return Document
-    End Function
-
     <Fact>
     Public Sub ListsShowTheDatabasesEbooksAndArticles()
         RunUi(Sub(Main)
                   Assert.Equal("eWriter pro", Main.Text)
-                  Saved("Ebook one", DocumentTypes.Ebook)
-                  Saved("Article one", DocumentTypes.Article)
+                  Saved(New EbookEntity, "Ebook one")
+                  Saved(New ArticleEntity, "Article one")
                   Click(Main, "rbpEbook")
                   Assert.Equal({"Ebook one"}, Rows(Of Object)(Member(Main, "uiEbooks")).Select(Function(d) CType(d, DocumentEntity).Name))
                   Click(Main, "rbpArticles")
@@ -147,13 +124,13 @@ Public Class EWriterMainTests
     Public Sub BackupAndRestoreRoundTripAndBadArchivesAreRefused()
         RunUi(Sub(Main)
                   Dim Archive As String = Folder & ".zip"
-                  Saved("Kept", DocumentTypes.Ebook)
+                  Saved(New EbookEntity, "Kept")
                   Answers.Enqueue(Sub(f) ChooseFile(f, Archive))
                   Click(Main, "itmBackup")
                   Using Zip As ZipArchive = ZipFile.OpenRead(Archive)
                       Assert.Contains("ETIGERCONTENT.EZC", Zip.Entries.Select(Function(e) e.FullName))
                   End Using
-                  Saved("After backup", DocumentTypes.Ebook)
+                  Saved(New EbookEntity, "After backup")
 
                   Dim NotAZip As String = Folder & ".text.zip"
                   File.WriteAllText(NotAZip, "not an archive")

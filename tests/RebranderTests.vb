@@ -58,7 +58,7 @@ Public Class RebranderTests
     Private Shared Function Answer(ByVal button As String, Optional ByVal typed As String = Nothing) As Boolean
         Shown.Clear()
         Dim me_ As Thread = Thread.CurrentThread
-        ' Only this thread's windows: other tests run windows of their own at the same time.
+        ' Only this thread's windows: the window tests' windows live on a UI thread of their own.
         Dim user As EventHandler = Sub(s, e)
                                        If Thread.CurrentThread IsNot me_ Then Return
                                        For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso Not x.InvokeRequired).ToArray()

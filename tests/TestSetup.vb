@@ -1,4 +1,5 @@
 ' The program keeps its data folder and connection in shared fields, so test classes run one at a time.
+Imports System.IO
 Imports System.Reflection
 Imports System.Runtime.ExceptionServices
 Imports System.Threading
@@ -42,9 +43,22 @@ End Module
 ''' (progress aside) with the next queued answer, as a user would, and clicks on the windows.
 ''' </summary>
 Public MustInherit Class WindowTests
+    Implements IDisposable
+    ''' <summary>The test's own data folder; files named after it (archives) go with it.</summary>
+    Protected ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "window-" & Guid.NewGuid().ToString("N"))
     Protected ReadOnly Answers As New Queue(Of Action(Of Form))
     ''' <summary>The captions of the windows answered.</summary>
     Protected ReadOnly Seen As New List(Of String)
+
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Directory.Delete(Folder, True)
+            For Each Archive As String In Directory.GetFiles(Path.GetTempPath(), Path.GetFileName(Folder) & ".*")
+                File.Delete(Archive)
+            Next
+        Catch
+        End Try
+    End Sub
 
     ''' <summary>Runs the job on the UI thread; every window is closed afterwards.</summary>
     Protected Sub RunUi(ByVal Job As Action)
@@ -129,6 +143,12 @@ Public MustInherit Class WindowTests
     ''' <summary>The grid of a list view.</summary>
     Protected Shared Function Grid(ByVal View As Control) As DataGridView
         Return DirectCast(Member(View, "GridControl1"), DataGridView)
+    End Function
+
+    Protected Shared Function Saved(Of T As EManager.EntityClasses.DocumentEntity)(ByVal Document As T, ByVal Name As String) As T
+        Document.Name = Name
+        Document.Save()
+        Return Document
     End Function
 
     Protected Shared Function Rows(Of T)(ByVal View As Control) As List(Of T)
