@@ -14,11 +14,7 @@ Public Class ContactContentTests
     ''' <summary>Runs the job on a database made as the program's start makes it.</summary>
     Private Overloads Sub RunUi(ByVal Job As Action)
         MyBase.RunUi(Sub()
-                         Database.DirectoryPath = Folder
-                         Database.DataPath = Path.Combine(Folder, "ETIGERCONTENT.EZC")
-                         Dim Data As New Database
-                         EManager.HelperClasses.DbUtils.ActualConnectionString = Data.GetConnection & ";Pooling=false"
-                         Assert.True(Data.SetupDatabase())
+                         Assert.True(UseData(Folder).SetupDatabase())
                          Job()
                      End Sub)
     End Sub

@@ -13,21 +13,12 @@ Public Class DocumentEditorTests
     Private Shared ReadOnly Ready As Boolean = MakeData()
 
     Private Shared Function MakeData() As Boolean
-        Return UseData().SetupDatabase()
-    End Function
-
-    ''' <summary>Points the program's shared data folder and connection at this class's own.</summary>
-    Private Shared Function UseData() As Database
-        Database.DirectoryPath = Folder
-        Database.DataPath = Path.Combine(Folder, "ETIGERCONTENT.EZC")
-        Dim Data As New Database
-        EManager.HelperClasses.DbUtils.ActualConnectionString = Data.GetConnection
-        Return Data
+        Return UseData(Folder).SetupDatabase()
     End Function
 
     Public Sub New()
         Assert.True(Ready)
-        UseData()
+        UseData(Folder)
     End Sub
 
     ''' <summary>The class's data folder stays for its other tests; every queued answer was used.</summary>

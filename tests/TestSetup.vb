@@ -38,6 +38,20 @@ Friend Module UiThread
     End Function
 End Module
 
+Friend Module TestData
+    ''' <summary>
+    ''' Points the program's shared data folder and connection at the folder; the Database returned
+    ''' makes the database there (SetupDatabase), as the program's start does.
+    ''' </summary>
+    Friend Function UseData(ByVal Folder As String) As EManager.Windows.Database
+        EManager.Windows.Database.DirectoryPath = Folder
+        EManager.Windows.Database.DataPath = Path.Combine(Folder, "ETIGERCONTENT.EZC")
+        Dim Data As New EManager.Windows.Database
+        EManager.HelperClasses.DbUtils.ActualConnectionString = Data.GetConnection
+        Return Data
+    End Function
+End Module
+
 ''' <summary>
 ''' What the window tests share: a job run on the UI thread while a timer answers each modal window
 ''' (progress aside) with the next queued answer, as a user would, and clicks on the windows.
