@@ -1,7 +1,9 @@
 Imports System.IO
 Imports FirebirdSql.Data.FirebirdClient
+Imports SD.LLBLGen.Pro.ORMSupportClasses
 Imports EManager
 Imports EManager.EntityClasses
+Imports EManager.CollectionClasses
 Imports EManager.HelperClasses
 Imports Xunit
 
@@ -102,6 +104,26 @@ Public Class EManagerDataTests
         Assert.Contains(ebooks, Function(d) d.Id = ebook.Id AndAlso d.Name = ebook.Name)
         Assert.Contains(articles, Function(d) d.Id = article.Id)
         Assert.DoesNotContain(ebooks, Function(d) d.Id = article.Id)
+    End Sub
+
+    <Fact>
+    Public Sub CollectionFiltersSortsAndLimits()
+        Dim company = Tag()
+        For Each n In {"b", "c", "a"}
+            Dim c As New ContactEntity()
+            c.Name = n : c.Companyname = company : c.City = If(n = "c", "Rome", "Oslo")
+            c.Save()
+        Next
+        Dim byName As New SortExpression(New SortClause(ContactFields.Name, SortOperator.Descending))
+        Dim filter As New PredicateExpression(ContactFields.Companyname = company)
+        filter.AddWithAnd(New PredicateExpression(ContactFields.City = "Oslo").AddWithOr(New FieldLikePredicate(ContactFields.Name, "c%")))
+        Dim contacts As New ContactCollection()
+        contacts.GetMulti(filter, 0, byName, Nothing)
+        Assert.Equal({"c", "b", "a"}, contacts.Select(Function(c) c.Name))
+        contacts.GetMulti(filter, 2, byName, Nothing)
+        Assert.Equal({"c", "b"}, contacts.Select(Function(c) c.Name))
+        contacts.GetMulti(New PredicateExpression(ContactFields.Companyname = company).AddWithAnd(ContactFields.City <> "Oslo"))
+        Assert.Equal("c", contacts.Single().Name)
     End Sub
 
     <Fact>
