@@ -54,6 +54,9 @@ Namespace SD.LLBLGen.Pro.ORMSupportClasses
             If TypeOf value Is [Enum] Then Return Convert.ChangeType(value, [Enum].GetUnderlyingType(value.GetType()))
             Return value
         End Function
+        ''' <summary>Last touches to the command text before it runs (SQL Server: SET ARITHABORT when asked).</summary>
+        Public Overridable Sub Finish()
+        End Sub
         ''' <summary>The head of a SELECT that limits the rows (Firebird: FIRST/SKIP).</summary>
         Public Overridable Function Limit(max As Long, skip As Long) As String
             Return If(max > 0, "FIRST " & max & " ", "") & If(skip > 0, "SKIP " & skip & " ", "")
@@ -132,11 +135,7 @@ Namespace SD.LLBLGen.Pro.ORMSupportClasses
 
         ''' <summary>UPDATE of the table's changed fields, of the row with the table's key values (as last read, else current). False when nothing changed.</summary>
         Public Function SetUpdate(fields As IEnumerable(Of IEntityFieldCore), table As String, restriction As IPredicate) As Boolean
-            Dim changed = fields.Where(Function(f) TableOf(f) = table AndAlso f.IsChanged).ToList()
-            If changed.Count = 0 Then Return False
-            Dim text = "UPDATE " & QuoteTable(table) & " SET " & String.Join(", ", changed.Select(Function(f) Quote(Info(f).SourceColumnName) & " = " & Parameter(f.CurrentValue)))
-            Command.CommandText = text & Where(KeyFilter(fields, table, restriction))
-            Return True
+            Return SetUpdateMulti(fields, table, KeyFilter(fields, table, restriction))
         End Function
 
         ''' <summary>UPDATE of the changed fields of the table on all rows the filter selects.</summary>
@@ -149,7 +148,7 @@ Namespace SD.LLBLGen.Pro.ORMSupportClasses
 
         ''' <summary>DELETE of the row of the table with the key values of the fields.</summary>
         Public Sub SetDelete(fields As IEnumerable(Of IEntityFieldCore), table As String, restriction As IPredicate)
-            Command.CommandText = "DELETE FROM " & QuoteTable(table) & Where(KeyFilter(fields, table, restriction))
+            SetDeleteMulti(table, KeyFilter(fields, table, restriction))
         End Sub
 
         ''' <summary>DELETE of the rows of the table the filter selects.</summary>

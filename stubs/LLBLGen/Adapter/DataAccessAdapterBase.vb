@@ -166,7 +166,7 @@ Namespace SD.LLBLGen.Pro.ORMSupportClasses
 		End Function
 
 		Private Sub ReadRows(builder As QueryBuilder, onRow As Action(Of IDataRecord))
-			TryCast(builder, SqlServerQueryBuilder)?.Finish()
+			builder.Finish()
 			Using command As IDbCommand = builder.Command, reader As IDataReader = FetchDataReader(New RetrievalQuery(command), CommandBehavior.Default)
 				While reader.Read()
 					onRow(reader)
@@ -175,7 +175,7 @@ Namespace SD.LLBLGen.Pro.ORMSupportClasses
 		End Sub
 
 		Private Shared Function Execute(builder As QueryBuilder) As Integer
-			TryCast(builder, SqlServerQueryBuilder)?.Finish()
+			builder.Finish()
 			Using builder.Command
 				Return builder.Command.ExecuteNonQuery()
 			End Using
@@ -212,10 +212,6 @@ Namespace SD.LLBLGen.Pro.ORMSupportClasses
 
 		Public Sub FetchEntityCollection(collectionToFill As IEntityCollection2, filterBucket As IRelationPredicateBucket, prefetchPath As IPrefetchPath2)
 			FetchEntityCollection(collectionToFill, filterBucket, 0, Nothing, prefetchPath)
-		End Sub
-
-		Public Sub FetchEntityCollection(collectionToFill As IEntityCollection2, filterBucket As IRelationPredicateBucket, maxNumberOfItemsToReturn As Integer, sortClauses As ISortExpression)
-			FetchEntityCollection(collectionToFill, filterBucket, maxNumberOfItemsToReturn, sortClauses, Nothing)
 		End Sub
 
 		''' <summary>Adds the entities the filter selects (all when Nothing) to the collection, then their prefetch path.</summary>
@@ -283,10 +279,6 @@ Namespace SD.LLBLGen.Pro.ORMSupportClasses
 #End Region
 
 #Region "Save and delete"
-		Public Function SaveEntity(entityToSave As IEntity2) As Boolean
-			Return SaveEntity(entityToSave, False)
-		End Function
-
 		''' <summary>Inserts a new entity (the fields that hold a value), else updates its changed fields by its key; then the
 		''' values count as saved. With refetchAfterSave the row is read back. False when an update finds no row.</summary>
 		Public Function SaveEntity(entityToSave As IEntity2, refetchAfterSave As Boolean) As Boolean

@@ -70,7 +70,7 @@ Namespace SD.LLBLGen.Pro.DQE.SqlServer
 			If skip > 0 Then Throw New NotSupportedException("Skipping rows needs paging, which this runtime does not write for SQL Server.")
 			Return If(max > 0, "TOP " & max & " ", "")
 		End Function
-		Friend Sub Finish()
+		Public Overrides Sub Finish()
 			If DynamicQueryEngine.ArithAbortOn Then Command.CommandText = "SET ARITHABORT ON; " & Command.CommandText
 		End Sub
 	End Class
