@@ -313,12 +313,9 @@ Namespace DevExpress.XtraBars
                                    End Sub
             Return dd
         End Function
-        Friend Sub Show(ByVal source As IPopupSource, ByVal p As Point)
-            Make(source).Show(p)
-        End Sub
         ''' <summary>Puts a control alone in a (non-menu) drop-down sized to it.</summary>
         Friend Sub Host(ByVal dd As ToolStripDropDown, ByVal c As Control)
-            dd.Items.Add(New ToolStripControlHost(c) With {.AutoSize = False, .Size = c.Size, .Margin = Padding.Empty})
+            dd.Items.Add(Host(c))
             dd.Size = c.Size + New Size(2, 2)
         End Sub
         Friend Function Host(ByVal c As Control) As ToolStripControlHost
@@ -334,16 +331,8 @@ Namespace DevExpress.XtraBars
         Public Property Ribbon As Ribbon.RibbonControl
         Public Property Manager As BarManager
         Public Event Popup As EventHandler
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal container As IContainer)
             container.Add(Me)
-        End Sub
-        Public Sub ShowPopup(ByVal p As Point)
-            Popups.Show(Me, p)
-        End Sub
-        Public Sub ShowPopup(ByVal manager As BarManager, ByVal p As Point)
-            Popups.Show(Me, p)
         End Sub
         Friend Overridable ReadOnly Property IsMenu As Boolean Implements IPopupSource.IsMenu
             Get
@@ -374,11 +363,8 @@ Namespace DevExpress.XtraBars
             Visible = False
             BorderStyle = Windows.Forms.BorderStyle.FixedSingle
         End Sub
-        Public Sub ShowPopup(ByVal p As Point)
-            Popups.Show(Me, p)
-        End Sub
         Public Sub ShowPopup(ByVal manager As BarManager, ByVal p As Point)
-            Popups.Show(Me, p)
+            Popups.Make(Me).Show(p)
         End Sub
         Public Sub HidePopup()
             If current IsNot Nothing Then current.Close()
@@ -411,11 +397,6 @@ Namespace DevExpress.XtraBars
         Public Property CanDockStyle As BarCanDockStyle = BarCanDockStyle.All
         Public ReadOnly Property OptionsBar As New BarOptions
         Public ReadOnly Property LinksPersistInfo As New List(Of LinkPersistInfo)
-        Public Sub New()
-        End Sub
-        Public Sub New(ByVal manager As BarManager)
-            manager.Bars.Add(Me)
-        End Sub
         Friend Function MakeStrip() As ToolStrip
             Dim links As New BarItemLinkCollection
             links.AddRange(LinksPersistInfo.Select(Function(i) New BarItemLink(i.Item, i.BeginGroup)))

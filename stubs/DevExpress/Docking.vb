@@ -37,11 +37,6 @@ Namespace DevExpress.XtraBars.Docking
         Public ReadOnly Property AutoHideContainers As New List(Of AutoHideContainer)
         Public ReadOnly Property RootPanels As New List(Of DockPanel)
         Public ReadOnly Property TopZIndexControls As New List(Of String)
-        Public Sub New()
-        End Sub
-        Public Sub New(ByVal container As IContainer)
-            container.Add(Me)
-        End Sub
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit

@@ -242,8 +242,6 @@ End Namespace
 Namespace DevExpress.XtraEditors.DXErrorProvider
     Public Class DXErrorProvider
         Inherits ErrorProvider
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal container As IContainer)
             MyBase.New(container)
         End Sub

@@ -78,8 +78,6 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Event GalleryItemClick As GalleryItemClickEventHandler
         Public Event GalleryCustomDrawItemImage As GalleryItemCustomDrawEventHandler
         Public Event GalleryCustomDrawItemText As GalleryItemCustomDrawEventHandler
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal container As IContainer)
             MyBase.New(container)
         End Sub

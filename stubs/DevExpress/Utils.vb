@@ -345,8 +345,6 @@ Namespace DevExpress.LookAndFeel
     ''' <summary>The designer component that holds the application's default look.</summary>
     Public Class DefaultLookAndFeel
         Inherits Component
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal container As IContainer)
             container.Add(Me)
         End Sub
