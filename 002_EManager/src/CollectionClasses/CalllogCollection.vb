@@ -28,10 +28,6 @@ Namespace CollectionClasses
 		''' <summary>Retrieves in this collection the CalllogEntity objects related to the passed in ProjectoutsourceEntity, limited by Filter.</summary>
 		''' <remarks>Uses the active transaction if any.</remarks>
 		Public Function GetMultiManyToOne(ByVal projectoutsourceInstance As IEntity, ByVal Filter As IPredicateExpression) As Boolean
-			' With no instance this falls back to the collection's own GetMulti on Filter alone.
-			If projectoutsourceInstance Is Nothing Then
-				Return Me.GetMulti(Filter, Me.MaxNumberOfItemsToReturn, Me.SortClauses, Nothing, 0, 0)
-			End If
 			If Not Me.SuppressClearInGetMulti Then
 				Me.Clear()
 			End If

@@ -97,16 +97,6 @@ Namespace EntityClasses
 			Return New List(Of IEntityCollection)()
 		End Function
 
-		''' <summary>Refetches this entity from the persistent storage</summary>
-		Public Overrides Function Refetch() As Boolean
-			Return Fetch(Documentright, Contentid)
-		End Function
-
-		''' <summary>Returns all relations of this entity</summary>
-		Public Overrides Function GetAllRelations() As List(Of IEntityRelation)
-			Return (New DocumentuseRelations()).GetAllRelations()
-		End Function
-
 		''' <summary>Retrieves the related DocumentEntity, reading it from the database the first time (or when forceFetch is True).</summary>
 		''' <returns>The document, or Nothing if none is set and none is found.</returns>
 		Public Overridable Function GetSingleDocument(forceFetch As Boolean) As DocumentEntity
@@ -165,11 +155,6 @@ Namespace EntityClasses
 		''' <summary>Updates the existing row of this entity using the entity's DAO.</summary>
 		Protected Overrides Function UpdateEntity() As Boolean
 			Return CType(CreateDAOInstance(), DocumentuseDAO).UpdateExisting(Fields, Transaction)
-		End Function
-
-		''' <summary>Updates the existing row of this entity using the entity's DAO and the passed in restriction.</summary>
-		Protected Overrides Function UpdateEntity(updateRestriction As IPredicate) As Boolean
-			Return CType(CreateDAOInstance(), DocumentuseDAO).UpdateExisting(Fields, Transaction, updateRestriction)
 		End Function
 
 		''' <summary>Initializes an empty instance of this entity.</summary>
@@ -242,19 +227,6 @@ Namespace EntityClasses
 		''' <summary>No field of this entity follows a property of a related entity.</summary>
 		Private Sub OnRelatedPropertyChanged(sender As Object, e As PropertyChangedEventArgs)
 		End Sub
-
-		''' <summary>Fetches the row with the given key into this entity.</summary>
-		Private Function Fetch(documentright As String, contentid As String) As Boolean
-			Try
-				OnFetch()
-				Fields(CInt(DocumentuseFieldIndex.Documentright)).ForcedCurrentValueWrite(documentright)
-				Fields(CInt(DocumentuseFieldIndex.Contentid)).ForcedCurrentValueWrite(contentid)
-				CreateDAOInstance().FetchExisting(Me, Transaction, Nothing, Nothing, Nothing)
-				Return (Fields.State = EntityState.Fetched)
-			Finally
-				OnFetchComplete()
-			End Try
-		End Function
 
 		Protected Overrides Function CreateDAOInstance() As IDao
 			Return DAOFactory.CreateDocumentuseDAO()
@@ -331,35 +303,6 @@ Namespace EntityClasses
 				value.SetRelatedEntity(Me, "Documentuse")
 			End If
 		End Sub
-
-		<XmlIgnore(), Browsable(False)> _
-		Protected Overrides ReadOnly Property LLBLGenProIsInHierarchyOfType As InheritanceHierarchyType
-			Get
-				Return InheritanceHierarchyType.None
-			End Get
-		End Property
-
-		<XmlIgnore(), Browsable(False)> _
-		Protected Overrides ReadOnly Property LLBLGenProIsSubType As Boolean
-			Get
-				Return False
-			End Get
-		End Property
-
-		<XmlIgnore(), Browsable(False)> _
-		Public Overrides ReadOnly Property LLBLGenProEntityTypeValue As Integer
-			Get
-				Return CInt(EntityType.DocumentuseEntity)
-			End Get
-		End Property
-
-		''' <summary>Names of the members which hold related entities.</summary>
-		Public NotInheritable Class MemberNames
-			Private Sub New()
-			End Sub
-			Public Shared ReadOnly Document As String = "Document"
-			Public Shared ReadOnly Contentuse As String = "Contentuse"
-		End Class
 
 	End Class
 End Namespace
