@@ -8,68 +8,25 @@ Namespace Data.EntityClasses
 	''' skin, icon, images, activation code) and its banners (1:n).</summary>
 	<Serializable()> _
 	Public Class SoftwareEntity
-		Inherits EntityBase2
+		Inherits CommonEntityBase
 
 		''' <summary>The banners of this software (1:n, on Softwarename).</summary>
 		Private _banner As EntityCollection(Of BannerEntity)
 
 		''' <summary>CTor</summary>
 		Public Sub New()
-			MyBase.New("SoftwareEntity")
-			InitClassEmpty(CreateValidator(), CreateFields())
+			MyBase.New(Data.EntityType.SoftwareEntity, Nothing)
 		End Sub
 
 		''' <summary>CTor</summary>
 		Public Sub New(ByVal fields As IEntityFields2)
-			MyBase.New("SoftwareEntity")
-			Me.SetName("SoftwareEntity")
-			InitClassEmpty(CreateValidator(), fields)
+			MyBase.New(Data.EntityType.SoftwareEntity, fields)
 		End Sub
-
-		''' <summary>Creates the Fields collection needed for a new Entity</summary>
-		Protected Overridable Function CreateFields() As IEntityFields2
-			Return EntityFieldsFactory.CreateEntityFieldsObject(Data.EntityType.SoftwareEntity)
-		End Function
 
 		''' <summary>Creates a new instance of the factory related to this entity</summary>
 		Protected Overrides Function CreateEntityFactory() As IEntityFactory2
 			Return New SoftwareEntityFactory()
 		End Function
-
-		''' <summary>Initializes the class members and the fields, as if it is a new Entity.</summary>
-		Protected Overridable Sub InitClassEmpty(ByVal validator As IValidator, ByVal fields As IEntityFields2)
-			Me.OnInitializing()
-			Me.InitClassMembers()
-			Me.Fields = fields
-			Me.IsNew = True
-			Me.Validator = validator
-			Me.OnInitialized()
-		End Sub
-
-		''' <summary>Returns the Data.EntityType enum value for this entity.</summary>
-		Public Overrides ReadOnly Property LLBLGenProEntityTypeValue() As Integer
-			Get
-				Return CInt(Data.EntityType.SoftwareEntity)
-			End Get
-		End Property
-
-		''' <summary>Gets the type of the hierarchy this entity is in: none.</summary>
-		Protected Overrides ReadOnly Property LLBLGenProIsInHierarchyOfType() As InheritanceHierarchyType
-			Get
-				Return InheritanceHierarchyType.None
-			End Get
-		End Property
-
-		''' <summary>Gets whether this entity is a subtype.</summary>
-		Protected Overrides ReadOnly Property LLBLGenProIsSubType() As Boolean
-			Get
-				Return False
-			End Get
-		End Property
-
-		Protected Overridable Sub InitClassMembers()
-			_banner = Nothing
-		End Sub
 
 		''' <summary>Adds a related entity to the navigator named; used by prefetch path logic.</summary>
 		Public Overrides Sub SetRelatedEntityProperty(ByVal propertyName As String, ByVal entity As IEntity2)
@@ -96,66 +53,42 @@ Namespace Data.EntityClasses
 		''' <summary>The Softwarename property of the Entity Software</summary>
 		Public Overridable ReadOnly Property Softwarename() As String
 			Get
-				Dim valueToReturn As Object = MyBase.GetCurrentFieldValue(CInt(SoftwareFieldIndex.Softwarename))
-				If valueToReturn Is Nothing Then
-					valueToReturn = TypeDefaultValue.GetDefaultValue(GetType(String))
-				End If
-				Return CStr(valueToReturn)
+				Return Value(Of String)(CInt(SoftwareFieldIndex.Softwarename))
 			End Get
 		End Property
 
 		''' <summary>The Softwareskin property of the Entity Software</summary>
 		Public Overridable ReadOnly Property Softwareskin() As String
 			Get
-				Dim valueToReturn As Object = MyBase.GetCurrentFieldValue(CInt(SoftwareFieldIndex.Softwareskin))
-				If valueToReturn Is Nothing Then
-					valueToReturn = TypeDefaultValue.GetDefaultValue(GetType(String))
-				End If
-				Return CStr(valueToReturn)
+				Return Value(Of String)(CInt(SoftwareFieldIndex.Softwareskin))
 			End Get
 		End Property
 
 		''' <summary>The Iconname property of the Entity Software</summary>
 		Public Overridable ReadOnly Property Iconname() As String
 			Get
-				Dim valueToReturn As Object = MyBase.GetCurrentFieldValue(CInt(SoftwareFieldIndex.Iconname))
-				If valueToReturn Is Nothing Then
-					valueToReturn = TypeDefaultValue.GetDefaultValue(GetType(String))
-				End If
-				Return CStr(valueToReturn)
+				Return Value(Of String)(CInt(SoftwareFieldIndex.Iconname))
 			End Get
 		End Property
 
 		''' <summary>The Logoimage property of the Entity Software</summary>
 		Public Overridable ReadOnly Property Logoimage() As Byte()
 			Get
-				Dim valueToReturn As Object = MyBase.GetCurrentFieldValue(CInt(SoftwareFieldIndex.Logoimage))
-				If valueToReturn Is Nothing Then
-					valueToReturn = TypeDefaultValue.GetDefaultValue(GetType(Byte()))
-				End If
-				Return CType(valueToReturn, Byte())
+				Return Value(Of Byte())(CInt(SoftwareFieldIndex.Logoimage))
 			End Get
 		End Property
 
 		''' <summary>The Splashimage property of the Entity Software</summary>
 		Public Overridable ReadOnly Property Splashimage() As Byte()
 			Get
-				Dim valueToReturn As Object = MyBase.GetCurrentFieldValue(CInt(SoftwareFieldIndex.Splashimage))
-				If valueToReturn Is Nothing Then
-					valueToReturn = TypeDefaultValue.GetDefaultValue(GetType(Byte()))
-				End If
-				Return CType(valueToReturn, Byte())
+				Return Value(Of Byte())(CInt(SoftwareFieldIndex.Splashimage))
 			End Get
 		End Property
 
 		''' <summary>The Activation property of the Entity Software</summary>
 		Public Overridable Property Activation() As String
 			Get
-				Dim valueToReturn As Object = MyBase.GetCurrentFieldValue(CInt(SoftwareFieldIndex.Activation))
-				If valueToReturn Is Nothing Then
-					valueToReturn = TypeDefaultValue.GetDefaultValue(GetType(String))
-				End If
-				Return CStr(valueToReturn)
+				Return Value(Of String)(CInt(SoftwareFieldIndex.Activation))
 			End Get
 			Set(ByVal value As String)
 				SetNewFieldValue(CInt(SoftwareFieldIndex.Activation), value)
@@ -165,22 +98,14 @@ Namespace Data.EntityClasses
 		''' <summary>The Optinhtml property of the Entity Software</summary>
 		Public Overridable ReadOnly Property Optinhtml() As String
 			Get
-				Dim valueToReturn As Object = MyBase.GetCurrentFieldValue(CInt(SoftwareFieldIndex.Optinhtml))
-				If valueToReturn Is Nothing Then
-					valueToReturn = TypeDefaultValue.GetDefaultValue(GetType(String))
-				End If
-				Return CStr(valueToReturn)
+				Return Value(Of String)(CInt(SoftwareFieldIndex.Optinhtml))
 			End Get
 		End Property
 
 		''' <summary>The Mainwebsite property of the Entity Software</summary>
 		Public Overridable ReadOnly Property Mainwebsite() As String
 			Get
-				Dim valueToReturn As Object = MyBase.GetCurrentFieldValue(CInt(SoftwareFieldIndex.Mainwebsite))
-				If valueToReturn Is Nothing Then
-					valueToReturn = TypeDefaultValue.GetDefaultValue(GetType(String))
-				End If
-				Return CStr(valueToReturn)
+				Return Value(Of String)(CInt(SoftwareFieldIndex.Mainwebsite))
 			End Get
 		End Property
 
