@@ -65,7 +65,6 @@ Namespace TXTextControl
 
     ''' <summary>Fields of a header or footer; Add puts a field at the header's input position.</summary>
     Public Class FieldCollection(Of T As TextField)
-        Implements IEnumerable(Of T)
         Private ReadOnly hf As HeaderFooter
         Friend Sub New(ByVal hf As HeaderFooter)
             Me.hf = hf
@@ -74,17 +73,6 @@ Namespace TXTextControl
             field.Pos = hf.Selection.Start
             hf.Fields.Add(field)
             Return True
-        End Function
-        Public ReadOnly Property Count As Integer
-            Get
-                Return hf.Fields.OfType(Of T).Count()
-            End Get
-        End Property
-        Public Function GetEnumerator() As IEnumerator(Of T) Implements IEnumerable(Of T).GetEnumerator
-            Return hf.Fields.OfType(Of T).GetEnumerator()
-        End Function
-        Private Function GetEnumerator1() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return GetEnumerator()
         End Function
     End Class
 

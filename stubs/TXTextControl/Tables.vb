@@ -20,12 +20,12 @@ Namespace TXTextControl
         Public Property GridLines As Boolean = True
 
         ''' <summary>Inserts an empty table on its own line at the input position.</summary>
-        Public Function Add(ByVal rows As Integer, ByVal columns As Integer, Optional ByVal id As Integer = 0) As Boolean
+        Public Function Add(ByVal rows As Integer, ByVal columns As Integer) As Boolean
             If rows < 1 OrElse columns < 1 OrElse Owner.CurrentOf(Of Table)() IsNot Nothing Then Return False
             Dim c As Integer = Owner.SelectionStart, t As String = Owner.Text
             Dim lead As String = If(c > 0 AndAlso t(c - 1) <> ControlChars.Lf, ControlChars.Lf, "")
             Owner.ReplaceText(c, 0, lead & ControlChars.Lf)
-            Dim tb As New Table(Owner) With {.ID = id}
+            Dim tb As New Table(Owner)
             Owner.Insert(tb, c + lead.Length, Table.Join(Enumerable.Range(0, rows).Select(Function(r) New List(Of String)(New String(columns - 1) {})).ToList())).Grows = True
             Owner.Select(c + lead.Length, 0)
             Return True
@@ -43,8 +43,6 @@ Namespace TXTextControl
         Friend Sub New(ByVal doc As TextControl)
             Me.Doc = doc
         End Sub
-
-        Public Property ID As Integer
 
         <Browsable(False)> Public ReadOnly Property Rows As New TableRowCollection(Me)
         <Browsable(False)> Public ReadOnly Property Columns As New TableColumnCollection(Me)
@@ -145,11 +143,6 @@ Namespace TXTextControl
         ''' <summary>Counted from 1.</summary>
         Public ReadOnly Property Row As Integer
         Public ReadOnly Property Column As Integer
-        Public ReadOnly Property Text As String
-            Get
-                Return tb.Grid()(Row - 1)(Column - 1)
-            End Get
-        End Property
         Public Sub [Select]()
             tb.SelectCells(Row - 1, Column - 1, False)
         End Sub
@@ -160,11 +153,6 @@ Namespace TXTextControl
         Friend Sub New(ByVal tb As Table)
             Me.tb = tb
         End Sub
-        Public ReadOnly Property Count As Integer
-            Get
-                Return tb.RowCount
-            End Get
-        End Property
         Public Function GetItem() As TableRow
             Return New TableRow(tb, tb.Current().Y)
         End Function
@@ -188,11 +176,6 @@ Namespace TXTextControl
         Friend Sub New(ByVal tb As Table)
             Me.tb = tb
         End Sub
-        Public ReadOnly Property Count As Integer
-            Get
-                Return tb.ColumnCount
-            End Get
-        End Property
         ''' <summary>Adds an empty column left (Before) or right (After) of the current cell.</summary>
         Public Function Add(ByVal position As TableAddPosition) As Boolean
             Dim g = tb.Grid(), c As Integer = tb.Current().X + If(position = TableAddPosition.AfterCurrentCell, 1, 0)
@@ -214,11 +197,6 @@ Namespace TXTextControl
         Friend Sub New(ByVal tb As Table)
             Me.tb = tb
         End Sub
-        Public ReadOnly Property Count As Integer
-            Get
-                Return tb.RowCount * tb.ColumnCount
-            End Get
-        End Property
         ''' <summary>The cell at the input position.</summary>
         Public Function GetItem() As TableCell
             Dim p As Point = tb.Current()
