@@ -139,7 +139,11 @@ Public Class EWriterMainTests
                   For Each Bad As String In {NotAZip, NoDatabase}
                       Answers.Enqueue(Sub(f) Press(f, "OK"))
                       Answers.Enqueue(Sub(f) ChooseFile(f, Bad))
-                      If Bad = NoDatabase Then Answers.Enqueue(Sub(f) Press(f, "OK"))
+                      ' The refusal is answered on the UI thread, where the user can reach it past the progress dialog.
+                      If Bad = NoDatabase Then Answers.Enqueue(Sub(f)
+                                                                   Assert.False(f.InvokeRequired)
+                                                                   Press(f, "OK")
+                                                               End Sub)
                       Click(Main, "itmRestore")
                       Assert.Equal(2, DocumentEntity.GetEbooks().Count)
                   Next

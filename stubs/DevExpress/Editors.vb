@@ -22,9 +22,15 @@ Namespace DevExpress.XtraEditors
         End Sub
     End Class
 
-    ''' <summary>Asks the user through the standard message box and returns the answer.</summary>
+    ''' <summary>
+    ''' Asks the user through the standard message box and returns the answer. A box asked for on a
+    ''' worker thread is shown on the UI thread: under Mono a modal dialog there (the progress
+    ''' dialog) would leave a box of another thread disabled, so it could never be answered.
+    ''' </summary>
     Public NotInheritable Class XtraMessageBox
         Public Shared Function Show(ByVal text As String, Optional ByVal caption As String = "", Optional ByVal buttons As MessageBoxButtons = MessageBoxButtons.OK, Optional ByVal icon As MessageBoxIcon = MessageBoxIcon.None) As DialogResult
+            Dim Ui As Form = Application.OpenForms.Cast(Of Form)().ToArray().FirstOrDefault(Function(f) f.IsHandleCreated AndAlso f.InvokeRequired)
+            If Ui IsNot Nothing Then Return CType(Ui.Invoke(New Func(Of DialogResult)(Function() MessageBox.Show(text, caption, buttons, icon))), DialogResult)
             Return MessageBox.Show(text, caption, buttons, icon)
         End Function
         Public Shared Function Show(ByVal owner As IWin32Window, ByVal text As String, Optional ByVal caption As String = "", Optional ByVal buttons As MessageBoxButtons = MessageBoxButtons.OK, Optional ByVal icon As MessageBoxIcon = MessageBoxIcon.None) As DialogResult
