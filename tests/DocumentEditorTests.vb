@@ -189,4 +189,51 @@ Public Class DocumentEditorTests
         Assert.Equal({"open-me", "owner", "None"}, {Stored.Documentpassword, Stored.Permissionpassword, Stored.Printingallowed})
     End Sub
 
+    <Fact>
+    Public Sub HeaderSettingsFormatTheWholeHeader()
+        RunUi(Sub()
+                  Dim Window As frmDocument = Open(New EbookEntity)
+                  Answers.Enqueue(Sub(f)
+                                      Fill(f, "txtHeaderFooter", "Chapter heading")
+                                      Press(f, "Ok")
+                                  End Sub)
+                  Click(Window, "itmHeader")
+                  Answers.Enqueue(Sub(f)
+                                      DirectCast(f.Controls.Find("cboHeaderFooter", True)(0), ComboBox).SelectedItem = TXTextControl.HeaderFooterType.FirstPageHeader
+                                      DirectCast(f.Controls.Find("chkBold", True)(0), CheckBox).Checked = True
+                                      DirectCast(f.Controls.Find("numFontSize", True)(0), NumericUpDown).Value = 16
+                                      Press(f, "Ok")
+                                  End Sub)
+                  Click(Window, "itmHeaderFooterFormat")
+                  Dim Header As TXTextControl.HeaderFooter = DirectCast(Editor(Window), TXTextControl.TextControl).HeadersAndFooters.GetItem(TXTextControl.HeaderFooterType.FirstPageHeader)
+                  Header.Selection.Start = 8
+                  Header.Selection.Length = Integer.MaxValue
+                  Assert.Equal({"heading", "True", "16"}, {Header.Selection.Text, CStr(Header.Selection.Bold), CStr(Header.Selection.FontSize)})
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub UndoAndRedoStepThroughEditsAndFormatting()
+        RunUi(Sub()
+                  Dim Window As frmDocument = Open(New EbookEntity)
+                  Dim Text As TXTextControl.TextControl = DirectCast(Editor(Window), TXTextControl.TextControl)
+                  Text.Text = "Hello world"
+                  Text.Select(6, 5)
+                  Click(Window, "itmBold")
+                  Text.Select(11, 0)
+                  Text.SelectedText = " again"
+                  Dim Shown As Func(Of String) = Function()
+                                                     Text.Select(6, 5)
+                                                     Return Text.Text & "|" & Text.Selection.Bold
+                                                 End Function
+                  Click(Window, "itmUndo")
+                  Assert.Equal("Hello world|True", Shown())
+                  Click(Window, "itmUndo")
+                  Assert.Equal("Hello world|False", Shown())
+                  Click(Window, "itmRedo")
+                  Click(Window, "itmRedo")
+                  Assert.Equal("Hello world again|True", Shown())
+              End Sub)
+    End Sub
+
 End Class

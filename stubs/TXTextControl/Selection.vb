@@ -54,7 +54,7 @@ Namespace TXTextControl
                 Return box.SelectionLength
             End Get
             Set(ByVal value As Integer)
-                box.SelectionLength = Math.Max(0, value)
+                box.SelectionLength = Math.Max(0, Math.Min(value, box.TextLength - box.SelectionStart))
             End Set
         End Property
 
@@ -67,13 +67,14 @@ Namespace TXTextControl
 
         ''' <summary>Changes the font of the selection piece by piece, so mixed fonts keep their other attributes.</summary>
         Private Sub ApplyFont(ByVal change As Func(Of Font, Font))
-            If box.SelectionFont IsNot Nothing OrElse box.SelectionLength = 0 Then box.SelectionFont = change(SelFont) : Return
+            If box.SelectionFont IsNot Nothing OrElse box.SelectionLength = 0 Then box.SelectionFont = change(SelFont) : TextControl.Record(box) : Return
             Dim s As Integer = box.SelectionStart, l As Integer = box.SelectionLength
             For i As Integer = s To s + l - 1
                 box.Select(i, 1)
                 box.SelectionFont = change(SelFont)
             Next
             box.Select(s, l)
+            TextControl.Record(box)
         End Sub
 
         Private Sub SetStyle(ByVal style As FontStyle, ByVal isOn As Boolean)
@@ -133,6 +134,7 @@ Namespace TXTextControl
             End Get
             Set(ByVal value As Color)
                 box.SelectionColor = value
+                TextControl.Record(box)
             End Set
         End Property
 
@@ -142,6 +144,7 @@ Namespace TXTextControl
             End Get
             Set(ByVal value As Color)
                 box.SelectionBackColor = value
+                TextControl.Record(box)
             End Set
         End Property
 
@@ -174,6 +177,7 @@ Namespace TXTextControl
             End Get
             Set(ByVal value As HorizontalAlignment)
                 box.SelectionAlignment = If(value = HorizontalAlignment.Justify, System.Windows.Forms.HorizontalAlignment.Left, CType(value, System.Windows.Forms.HorizontalAlignment))
+                TextControl.Record(box)
             End Set
         End Property
 
@@ -183,6 +187,7 @@ Namespace TXTextControl
             End Get
             Set(ByVal value As Integer)
                 box.SelectionIndent = value
+                TextControl.Record(box)
             End Set
         End Property
 
@@ -192,6 +197,7 @@ Namespace TXTextControl
             End Get
             Set(ByVal value As Integer)
                 box.SelectionRightIndent = value
+                TextControl.Record(box)
             End Set
         End Property
 
@@ -201,6 +207,7 @@ Namespace TXTextControl
             End Get
             Set(ByVal value As Integer)
                 box.SelectionHangingIndent = value
+                TextControl.Record(box)
             End Set
         End Property
 
@@ -210,6 +217,7 @@ Namespace TXTextControl
             End Get
             Set(ByVal value As Integer())
                 box.SelectionTabs = value
+                TextControl.Record(box)
             End Set
         End Property
     End Class
@@ -229,6 +237,7 @@ Namespace TXTextControl
             End Get
             Set(ByVal value As ListType)
                 box.SelectionBullet = (value = ListType.Bullet)
+                TextControl.Record(box)
                 Dim s As Integer = box.SelectionStart, en As Integer = s + box.SelectionLength
                 Dim t As String = box.Text, ls As Integer = If(s = 0, 0, t.LastIndexOf(ControlChars.Lf, s - 1) + 1)
                 ' Paragraph starts in the selection, last first so earlier places stay put.

@@ -38,6 +38,9 @@ Namespace TXTextControl
             Public Owner As Object
             ' A table takes in text typed at its end (into its last cell); other parts do not.
             Public Grows As Boolean
+            Public Function Copy() As Span
+                Return CType(MemberwiseClone(), Span)
+            End Function
         End Class
 
         Friend ReadOnly Spans As New List(Of Span)
@@ -136,7 +139,7 @@ Namespace TXTextControl
         ' An edit replaced n characters at p by m others: every held object moves with the text,
         ' and one whose text is gone entirely is dropped from the document.
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
-            Dim t As String = Text, p As Integer = 0, s As Integer = 0, n, m As Integer
+            Dim t As String = Text, p As Integer = 0, s As Integer = 0, n, m As Integer, user As Boolean = pending Is Nothing
             If pending IsNot Nothing AndAlso t.Length = prevText.Length - pending(1) + pending(2) Then
                 p = pending(0) : n = pending(1) : m = pending(2) : pending = Nothing
             ElseIf pending IsNot Nothing AndAlso t.Length = prevText.Length - pending(1) Then
@@ -157,6 +160,8 @@ Namespace TXTextControl
                 If sp.Len > 0 AndAlso en <= st Then Spans.Remove(sp)
                 sp.Pos = st : sp.Len = Math.Max(0, en - st)
             Next
+            ' One typed character (not a line break) goes on the step of the characters typed before it.
+            If user Then Record(Me, If(n = 0 AndAlso m = 1 AndAlso t(p) <> ControlChars.Lf, p, -1))
             MyBase.OnTextChanged(e)
             RaiseEvent Changed(Me, e)
             UpdateStatus()
@@ -170,6 +175,7 @@ Namespace TXTextControl
             pending = {pos, len, text.Length}
             SelectedText = text
             pending = Nothing
+            Record(Me)
         End Sub
 
         Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)
@@ -191,6 +197,7 @@ Namespace TXTextControl
             If TextLength = before AndAlso txt <> "" Then ReplaceText(start, 0, txt)
             Dim sp As New Span With {.Pos = start, .Len = TextLength - before, .Owner = obj}
             Spans.Add(sp)
+            Record(Me)
             Return sp
         End Function
 
@@ -235,12 +242,71 @@ Namespace TXTextControl
         End Sub
 #End Region
 
+#Region "Undo"
+        ' The document after each change: text and formatting as RTF, the held parts' places and the
+        ' selection. Undo goes back to the step before, Redo forward again.
+        Private Class State
+            Public Rtf As String, Parts As List(Of Span), Start, Length, Size As Integer
+        End Class
+        Private ReadOnly history As New List(Of State)
+        Private at As Integer = -1, typedTo As Integer = -1, restoring As Boolean
+
+        ''' <summary>
+        ''' Records the document of box (when it is a text control) as a step; typed is where a
+        ''' character was typed, so typing that goes on stays one step.
+        ''' </summary>
+        Friend Shared Sub Record(ByVal box As RichTextBox, Optional ByVal typed As Integer = -1)
+            Dim tx As TextControl = TryCast(box, TextControl)
+            If tx Is Nothing OrElse tx.restoring Then Return
+            Dim st As New State With {.Rtf = tx.Rtf, .Parts = tx.Spans.Select(Function(x) x.Copy()).ToList(), .Start = tx.SelectionStart, .Length = tx.SelectionLength, .Size = tx.TextLength}
+            If tx.at >= 0 AndAlso (tx.history(tx.at).Rtf = st.Rtf OrElse (typed >= 0 AndAlso typed = tx.typedTo)) Then
+                tx.history(tx.at) = st
+            Else
+                tx.history.RemoveRange(tx.at + 1, tx.history.Count - tx.at - 1)
+                tx.history.Add(st) : tx.at += 1
+            End If
+            tx.typedTo = If(typed >= 0, typed + 1, -1)
+        End Sub
+
+        Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
+            MyBase.OnHandleCreated(e)
+            If at < 0 Then Record(Me)
+        End Sub
+
+        Public Shadows Sub Undo()
+            If at > 0 Then at -= 1 : Restore(history(at))
+        End Sub
+
+        Public Shadows Sub Redo()
+            If at < history.Count - 1 Then at += 1 : Restore(history(at))
+        End Sub
+
+        Private Sub Restore(ByVal st As State)
+            restoring = True
+            Rtf = st.Rtf
+            ' The box ends the RTF it reads with a line break of its own.
+            If TextLength > st.Size Then [Select](st.Size, TextLength - st.Size) : SelectedText = ""
+            Spans.Clear() : Spans.AddRange(st.Parts.Select(Function(x) x.Copy()))
+            [Select](st.Start, st.Length)
+            restoring = False : typedTo = -1
+        End Sub
+
+        ' Ctrl+Z and Ctrl+Y go to the same Undo and Redo.
+        Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
+            If keyData = (Keys.Control Or Keys.Z) Then Undo() : Return True
+            If keyData = (Keys.Control Or Keys.Y) Then Redo() : Return True
+            Return MyBase.ProcessCmdKey(msg, keyData)
+        End Function
+#End Region
+
 #Region "Load and save"
         Public Overloads Sub Load(ByVal path As String, ByVal type As StreamType)
             Dim body As String = File.ReadAllText(path)
             Spans.Clear()
             If type = StreamType.RichTextFormat Then Rtf = HeadersAndFooters.ReadRtf(body) Else Text = body
             SelectionStart = 0
+            history.Clear() : at = -1
+            Record(Me)
         End Sub
 
         Public Overloads Sub Save(ByVal path As String, ByVal type As StreamType)
@@ -337,7 +403,7 @@ Namespace TXTextControl
 #Region "Format dialogs"
         Public Sub FontDialog()
             Using dlg As New FontDialog With {.ShowColor = True, .Font = If(SelectionFont, Font), .Color = SelectionColor}
-                If dlg.ShowDialog(FindForm()) = DialogResult.OK Then SelectionFont = dlg.Font : SelectionColor = dlg.Color
+                If dlg.ShowDialog(FindForm()) = DialogResult.OK Then SelectionFont = dlg.Font : SelectionColor = dlg.Color : Record(Me)
             End Using
         End Sub
 
