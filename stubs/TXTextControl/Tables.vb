@@ -26,7 +26,7 @@ Namespace TXTextControl
             Dim lead As String = If(c > 0 AndAlso t(c - 1) <> ControlChars.Lf, ControlChars.Lf, "")
             Owner.ReplaceText(c, 0, lead & ControlChars.Lf)
             Dim tb As New Table(Owner)
-            Owner.Insert(tb, c + lead.Length, Table.Join(Enumerable.Range(0, rows).Select(Function(r) New List(Of String)(New String(columns - 1) {})).ToList())).Grows = True
+            Owner.Insert(tb, c + lead.Length, Table.Join(Enumerable.Range(0, rows).Select(Function(r) New List(Of String)(New String(columns - 1) {})).ToList()))
             Owner.Select(c + lead.Length, 0)
             Return True
         End Function
@@ -116,7 +116,7 @@ Namespace TXTextControl
             Dim sp = Doc.SpanOf(Me), en As Integer = sp.Pos + sp.Len
             Doc.ReplaceText(en, 0, ControlChars.Lf & ControlChars.Lf)
             sp.Len = en - sp.Pos
-            Doc.Insert(New Table(Doc), en + 2, Join(g.Skip(at).ToList())).Grows = True
+            Doc.Insert(New Table(Doc), en + 2, Join(g.Skip(at).ToList()))
             ' The input position stays in the current row: the new table's first, or this one's last.
             If position = TableAddPosition.BeforeCurrentCell Then Doc.Select(en + 2, 0) Else SelectCells(at - 1, 0, False) : Doc.Select(Doc.SelectionStart, 0)
             Return True

@@ -195,7 +195,7 @@ Namespace TXTextControl
             [Select](start, 0)
             If rtf IsNot Nothing Then SelectedRtf = rtf
             If TextLength = before AndAlso txt <> "" Then ReplaceText(start, 0, txt)
-            Dim sp As New Span With {.Pos = start, .Len = TextLength - before, .Owner = obj}
+            Dim sp As New Span With {.Pos = start, .Len = TextLength - before, .Owner = obj, .Grows = TypeOf obj Is Table}
             Spans.Add(sp)
             Record(Me)
             Return sp
