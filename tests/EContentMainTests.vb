@@ -176,6 +176,7 @@ Public Class EContentMainTests
                   Scan.Close()
                   Click(Main, "itmPurchasedRefresh")
                   Assert.Equal(3, Rows(Of ResellercontentEntity)(List).Count)
+                  Assert.All(Rows(Of ResellercontentEntity)(List), Sub(c) Assert.True(File.Exists(Database.DirectoryPath & "\" & c.Id)))
 
                   Answers.Enqueue(Sub(f)
                                       f.Controls("File Type").Text = "txt"
@@ -191,6 +192,23 @@ Public Class EContentMainTests
                   Dim Left As New ResellercontentCollection
                   Left.GetMulti(Nothing)
                   Assert.Equal({"report"}, Left.Cast(Of ResellercontentEntity)().Select(Function(c) c.Name))
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub PurchasedContentsEditorDeletesTheCopyOfItsFile()
+        RunUi(Sub(Main)
+                  Dim Bought As String = Path.Combine(Folder, "guide.txt")
+                  File.WriteAllText(Bought, "a guide")
+                  Click(Main, "rbpPurchases")
+                  Answers.Enqueue(Sub(f) ChooseFile(f, Bought))
+                  Click(Main, "itmPurchasedNew")
+                  Dim Stored As String = Database.DirectoryPath & "\" & Rows(Of ResellercontentEntity)(Member(Main, "uiContent")).Single().Id
+                  Assert.Equal("a guide", File.ReadAllText(Stored))
+                  Answers.Enqueue(Sub(f) Press(f, "Yes"))
+                  Click(Application.OpenForms.OfType(Of frmContent)().Single(), "itmDelete")
+                  Assert.False(File.Exists(Stored))
+                  Assert.True(File.Exists(Bought))
               End Sub)
     End Sub
 

@@ -4,7 +4,8 @@ Imports EManager.EntityClasses
 
 ''' <summary>
 ''' The Scan window: looks through a folder and its subfolders for content files of the given types
-''' that are not recorded yet, and records the ones left checked as purchased content.
+''' that are not recorded yet, and records the ones left checked as purchased content, each with a
+''' copy of its file in the data folder under its Id.
 ''' </summary>
 Public Class frmContentSearch
 
@@ -43,7 +44,9 @@ Public Class frmContentSearch
         Dim Recorded As Integer = 0
         Try
             For Each FileName As String In lstFiles.CheckedItems.Cast(Of String)().ToList()
-                uiPurchasedContent.ContentFor(FileName).Save()
+                Dim Item As ResellercontentEntity = uiPurchasedContent.ContentFor(FileName)
+                File.Copy(FileName, Database.DirectoryPath & "\" & Item.Id)
+                Item.Save()
                 lstFiles.Items.Remove(FileName)
                 Recorded += 1
             Next

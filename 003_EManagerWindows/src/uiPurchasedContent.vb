@@ -5,7 +5,8 @@ Imports EManager.EntityClasses
 
 ''' <summary>
 ''' The purchased page: the content bought for resale, each item a file on disk recorded by its
-''' location. A search narrows the list; a refresh of the page shows all again.
+''' location, with a copy kept in the data folder under the item's Id. A search narrows the list; a
+''' refresh of the page shows all again.
 ''' </summary>
 Public Class uiPurchasedContent
 
@@ -63,8 +64,8 @@ Public Class uiPurchasedContent
     End Function
 
     ''' <summary>
-    ''' Picks a file, records it as a new item and raises NewContent_Added for it; a file already
-    ''' recorded is refused.
+    ''' Picks a file, records it as a new item (copying the file into the data folder under its Id)
+    ''' and raises NewContent_Added for it; a file already recorded is refused.
     ''' </summary>
     Public Sub LoadNewContent()
         Dim FileName As String = PickFile(New OpenFileDialog With {.Title = "New Content"}, "")
@@ -75,6 +76,7 @@ Public Class uiPurchasedContent
         End If
         Dim Item As ResellercontentEntity = ContentFor(FileName)
         Try
+            File.Copy(FileName, Database.DirectoryPath & "\" & Item.Id)
             Item.Save()
         Catch ex As Exception
             XtraMessageBox.Show(ex.ToString, "Save Error")
