@@ -67,6 +67,15 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
+        ''' <summary>A numeric mask lets in only digits, one decimal separator and a leading minus.</summary>
+        Protected Overrides Sub OnKeyPress(ByVal e As KeyPressEventArgs)
+            MyBase.OnKeyPress(e)
+            If props.Mask.MaskType <> Mask.MaskType.Numeric OrElse Char.IsControl(e.KeyChar) OrElse Char.IsDigit(e.KeyChar) Then Return
+            Dim Kept As String = Text.Remove(SelectionStart, SelectionLength)
+            Dim Separator As String = Globalization.NumberFormatInfo.CurrentInfo.NumberDecimalSeparator
+            e.Handled = Not (e.KeyChar = Separator AndAlso Not Kept.Contains(Separator) OrElse e.KeyChar = "-"c AndAlso SelectionStart = 0 AndAlso Not Kept.Contains("-"))
+        End Sub
+
         Protected Overrides Sub OnHandleCreated(ByVal e As EventArgs)
             MyBase.OnHandleCreated(e)
             If props.MaxLength > 0 Then MaxLength = props.MaxLength
