@@ -246,6 +246,23 @@ Public Class ContactContentTests
     End Sub
 
     <Fact>
+    Public Sub DeletingOneCategoryLeavesTheOthers()
+        RunUi(Sub()
+                  For Each Name As String In {"Alpha", "Beta", "Gamma"}
+                      Dim Category As New CategoryEntity
+                      Category.Categorytype = Name
+                      Category.Save()
+                  Next
+                  Dim Categories As Form = Opened(New dlgCategories)
+                  SelectRow(Categories, "UiCategories1", "Beta")
+                  Answers.Enqueue(Sub(f) Press(f, "Yes"))
+                  Click(Categories, "itmDelete")
+                  Assert.Equal({"Alpha", "Gamma"}, Rows(Of CategoryEntity)(Member(Categories, "UiCategories1")).Select(Function(c) c.Categorytype).OrderBy(Function(n) n))
+                  Assert.Equal({"Alpha", "Gamma"}, Stored(New CategoryCollection).Select(Function(c) c.Categorytype).OrderBy(Function(n) n))
+              End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PickListsReturnTheChoiceSaveEditsAndDeleteAfterAsking()
         RunUi(Sub()
                   For Each Name As String In {"Alpha", "Beta"}

@@ -105,7 +105,6 @@ Public Class uiCategories
                     Categories.Remove(category)
                 Next
 
-                GridView1.DeleteSelectedRows()
 
             Catch ex As Exception
                 XtraMessageBox.Show(ex.ToString, "Deletion Error")
