@@ -437,13 +437,15 @@ Namespace EntityClasses
 		''' <summary>setups the sync logic for member _projectoutsource</summary>
 		''' <param name="relatedEntity">Instance to set as the related entity of type entityType</param>
 		Private Sub SetupSyncProjectoutsource(ByVal relatedEntity As IEntity)
-			' The old link is removed first, signalling the old entity and resetting the FK
-			' fields, so only one project is ever linked.
-			DesetupSyncProjectoutsource(True, True)
-			_projectoutsource = CType(relatedEntity, ProjectoutsourceEntity)
-			' The fetched flag goes with the new link, so the framework can tell a loaded project
-			' from one assigned in code.
-			Me.PerformSetupSyncRelatedEntity( _projectoutsource, New PropertyChangedEventHandler( AddressOf OnProjectoutsourcePropertyChanged ), "Projectoutsource", CalllogEntity.Relations.ProjectoutsourceEntityUsingProjectoutsourceid, True, _alreadyFetchedProjectoutsource, New String() {  } )
+			' When a different project is assigned, the old link is removed first, signalling the
+			' old entity and resetting the FK fields, so only one project is ever linked.
+			If Not _projectoutsource Is relatedEntity Then
+				DesetupSyncProjectoutsource(True, True)
+				_projectoutsource = CType(relatedEntity, ProjectoutsourceEntity)
+				' The fetched flag goes with the new link, so the framework can tell a loaded project
+				' from one assigned in code.
+				Me.PerformSetupSyncRelatedEntity( _projectoutsource, New PropertyChangedEventHandler( AddressOf OnProjectoutsourcePropertyChanged ), "Projectoutsource", CalllogEntity.Relations.ProjectoutsourceEntityUsingProjectoutsourceid, True, _alreadyFetchedProjectoutsource, New String() {  } )
+			End If
 		End Sub
 
 		''' <summary>Handles property changed events of related entities and relays them.</summary>
