@@ -87,6 +87,10 @@ Namespace SD.LLBLGen.Pro.ORMSupportClasses
         Public Sub New(field As IEntityFieldCore, op As ComparisonOperator, value As Object)
             _field = field : _op = op : _value = value
         End Sub
+        ''' <summary>The form naming the field's table by its alias in the query's joins (aliases are not used by this runtime).</summary>
+        Public Sub New(field As IEntityField, op As ComparisonOperator, value As Object, objectAlias As String)
+            Me.New(field, op, value)
+        End Sub
         ''' <summary>The adapter style's form; the persistence info is found by the builder's resolver.</summary>
         Public Sub New(field As IEntityFieldCore, persistenceInfo As IFieldPersistenceInfo, op As ComparisonOperator, value As Object)
             Me.New(field, op, value)

@@ -372,7 +372,7 @@ Namespace EntityClasses
 
 				' Limits the join to the Documentuse rows of this entity's key. The key is read at
 				' call time, so a changed Righttype fetches the documents of the new key.
-				filterToUse.Add(New FieldCompareValuePredicate(ContentuseFields.Righttype, ComparisonOperator.Equal, Me.Righttype))
+				filterToUse.Add(New FieldCompareValuePredicate(ContentuseFields.Righttype, ComparisonOperator.Equal, Me.Righttype, "__ContentuseEntity__"))
 
 				' When not forcing, documents already in the collection are kept and new results
 				' are added. A forced fetch clears it first.
