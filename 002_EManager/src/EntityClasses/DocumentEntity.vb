@@ -470,7 +470,7 @@ Namespace EntityClasses
 				relationsToUse.Add(DocumentuseEntity.Relations.ContentuseEntityUsingDocumentright, "Documentuse_", String.Empty, SD.LLBLGen.Pro.ORMSupportClasses.JoinHint.None)
 				' Rows are chosen by this entity's current in-memory Id. If Id has been changed
 				' and not saved, the query matches the new value.
-				filter.Add(New SD.LLBLGen.Pro.ORMSupportClasses.FieldCompareValuePredicate(EManager.HelperClasses.DocumentFields.Id, SD.LLBLGen.Pro.ORMSupportClasses.ComparisonOperator.Equal, Me.Id))
+				filter.Add(New SD.LLBLGen.Pro.ORMSupportClasses.FieldCompareValuePredicate(EManager.HelperClasses.DocumentFields.Id, SD.LLBLGen.Pro.ORMSupportClasses.ComparisonOperator.Equal, Me.Id, "__DocumentEntity__"))
 				' Without forceFetch, fetched rows are merged into the current contents instead of
 				' replacing them.
 				Me._contentuseCollectionViaDocumentuse.SuppressClearInGetMulti = Not forceFetch
