@@ -578,11 +578,12 @@ Namespace EntityClasses
         ''' <param name="relatedEntity">Instance to set as the related entity of type entityType</param>
         Private Sub SetupSyncContact(relatedEntity As IEntity)
             ' Any previous contact is detached first, with signalling and an FK reset, before the
-            ' new one is attached. Passing the same contact again therefore still goes through a
-            ' full detach and attach.
-            DesetupSyncContact(True, True)
-            Me._contact = DirectCast(relatedEntity, ContactEntity)
-            Me.PerformSetupSyncRelatedEntity( _contact, new PropertyChangedEventHandler( AddressOf OnContactPropertyChanged ), "Contact", Relations.ContactEntityUsingContactid, True, _alreadyFetchedContact, New String() {} )
+            ' new one is attached. Passing the same contact again leaves the existing link as it is.
+            If Not Me._contact Is relatedEntity Then
+                DesetupSyncContact(True, True)
+                Me._contact = DirectCast(relatedEntity, ContactEntity)
+                Me.PerformSetupSyncRelatedEntity( _contact, new PropertyChangedEventHandler( AddressOf OnContactPropertyChanged ), "Contact", Relations.ContactEntityUsingContactid, True, _alreadyFetchedContact, New String() {} )
+            End If
         End Sub
 
         ''' <summary>Handles property changed events of related entity of type ContactEntity</summary>
