@@ -452,13 +452,15 @@ Namespace EntityClasses
 		''' <summary> Synchronizes the related entity of Note with the entity Note
 		''' for the conditional many to one relation. </summary>
 		Private Sub SetupSyncContact(relatedEntity As IEntity)
-			' The previous contact is detached with signalling and FK reset before the new one
-			' replaces it. This means at most one contact is ever linked.
-			DesetupSyncContact(True, True)
-			_contact = CType(relatedEntity, ContactEntity)
-			' No field names are passed, so no field of this note follows property changes of the
-			' contact. OnContactPropertyChanged has no cases.
-			PerformSetupSyncRelatedEntity(_contact, New PropertyChangedEventHandler(AddressOf OnContactPropertyChanged), "Contact", Relations.ContactEntityUsingContactid, True, _alreadyFetchedContact, New String() {} )
+			' When a different contact is given, the previous contact is detached with signalling
+			' and FK reset before the new one replaces it. This means at most one contact is ever linked.
+			If Not _contact Is relatedEntity Then
+				DesetupSyncContact(True, True)
+				_contact = CType(relatedEntity, ContactEntity)
+				' No field names are passed, so no field of this note follows property changes of the
+				' contact. OnContactPropertyChanged has no cases.
+				PerformSetupSyncRelatedEntity(_contact, New PropertyChangedEventHandler(AddressOf OnContactPropertyChanged), "Contact", Relations.ContactEntityUsingContactid, True, _alreadyFetchedContact, New String() {} )
+			End If
 		End Sub
 		
 		''' <summary> Handles property change events of properties in related entities with the mapping to the referenced field in this entity.</summary>
