@@ -266,7 +266,7 @@ Namespace EntityClasses
                 relationsToUse.Add(ProjectoutsourceEntity.Relations.ContactEntityUsingOutsourceid, "Projectoutsource_", String.Empty, JoinHint.None)
                 ' This restricts the join to this project's Id, so only contacts linked through
                 ' this project's Projectoutsource rows are returned.
-                selectFilter.Add(New FieldCompareValuePredicate(ProjectsFields.Id, ComparisonOperator.Equal, Me.Id))
+                selectFilter.Add(New FieldCompareValuePredicate(ProjectsFields.Id, ComparisonOperator.Equal, Me.Id, "__ProjectsEntity__"))
                 ' Without forceFetch the existing contents are kept, and the flag is reset after
                 ' GetMulti.
                 _contactCollectionViaProjectoutsource.SuppressClearInGetMulti = Not forceFetch
