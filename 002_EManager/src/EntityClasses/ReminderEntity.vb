@@ -396,7 +396,7 @@ Namespace EntityClasses
 				myCollectionRelations.Add(ContactreminderEntity.Relations.ContactEntityUsingContactid, "Contactreminder_", String.Empty, JoinHint.None)
 				' The filter keeps only link rows for this reminder's Id. A reminder with no links
 				' gives an empty collection, not Nothing.
-				myFilter.Add(New FieldCompareValuePredicate(ReminderFields.Id, ComparisonOperator.Equal, Me.Id))
+				myFilter.Add(New FieldCompareValuePredicate(ReminderFields.Id, ComparisonOperator.Equal, Me.Id, "__ReminderEntity__"))
 				' As in GetMultiContactreminder, without forceFetch the existing contacts are
 				' kept, and the setting is reset after the fetch.
 				Me._contactCollectionViaContactreminder.SuppressClearInGetMulti=not forceFetch
