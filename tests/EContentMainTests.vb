@@ -237,6 +237,16 @@ Public Class EContentMainTests
                       Assert.Contains("ETIGERCONTENT.EZC", Zip.Entries.Select(Function(e) e.FullName))
                   End Using
                   File.Delete(Archive)
+
+                  ' An archive that can't be written, here in a folder that is gone, is reported.
+                  Answers.Enqueue(Sub(f) ChooseFile(f, Path.Combine(Folder, "gone", "backup.zip")))
+                  Answers.Enqueue(Sub(f) Press(f, "OK"))
+                  Click(Main, "itmBackup")
+                  For i As Integer = 1 To 100
+                      If Seen.Contains("Data Backup Error") Then Exit For
+                      Pump()
+                  Next
+                  Assert.Equal("Data Backup Error", Seen.Last())
               End Sub)
     End Sub
 

@@ -117,13 +117,14 @@ Public Class Database
             Dim ass As Assembly = Assembly.GetExecutingAssembly()
             ' The resource name is the root namespace plus the file name, so renaming either one
             ' breaks this lookup.
-            Dim sr As TextReader = New StreamReader(ass.GetManifestResourceStream("EManager.Windows.CreateDatabase.sql"))
+            Using sr As TextReader = New StreamReader(ass.GetManifestResourceStream("EManager.Windows.CreateDatabase.sql"))
 
-            'Create the database
-            FbConnection.CreateDatabase(sqlCon.ToString)
+                'Create the database
+                FbConnection.CreateDatabase(sqlCon.ToString)
 
-            'Create the structure
-            If RunScript(sr) = False Then Throw New Exception("Tables were not created successfully.")
+                'Create the structure
+                If RunScript(sr) = False Then Throw New Exception("Tables were not created successfully.")
+            End Using
 
             'Set the version number
 
@@ -157,6 +158,10 @@ Public Class Database
         Dim result As DialogResult = XtraMessageBox.Show(Warning, "Update Warning", MessageBoxButtons.YesNo)
         If result = DialogResult.Yes Then
             BackupData()
+            ' The script waits until the archive is complete.
+            Do While BackupWorker.IsBusy
+                Application.DoEvents()
+            Loop
         End If
 
         Try
@@ -266,6 +271,7 @@ Public Class Database
 
     Private Sub BackupWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles BackupWorker.RunWorkerCompleted
         Progress.Close()
+        If e.Error IsNot Nothing Then XtraMessageBox.Show(e.Error.ToString(), "Data Backup Error")
     End Sub
 
     Public Sub RestoreData()
@@ -339,14 +345,19 @@ Public Class Database
             End If
         Next
 
-        ' Checks the version of the restored file, so an archive from an older program version is
-        ' upgraded at once.
-        SetupDatabase()
+        ' Marks the restore as done, so the version of the restored file is checked once the worker
+        ' completes and an archive from an older program version is upgraded at once.
+        e.Result = True
 
     End Sub
 
     Private Sub RestoreWorker_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles RestoreWorker.RunWorkerCompleted
         Progress.Close()
+        If e.Error IsNot Nothing Then
+            XtraMessageBox.Show(e.Error.ToString(), "Data Restore Error")
+        ElseIf e.Result IsNot Nothing Then
+            SetupDatabase()
+        End If
     End Sub
 
 
