@@ -2,6 +2,7 @@ Public Class dlgOutsourceTypes
 
     Private Type As EntityClasses.OutsourcetypeEntity
     Private OutsourceTypes As New CollectionClasses.OutsourcetypeCollection
+    Private SaveFailed As Boolean
 
     Sub New()
 
@@ -42,15 +43,19 @@ Public Class dlgOutsourceTypes
             UiContactType1.Outsourcetypes = OutsourceTypes
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
         End Try
 
     End Sub
 
     Private Sub SaveAll()
+        SaveFailed = False
         Try
             OutsourceTypes.SaveMulti()
         Catch ex As Exception
+            SaveFailed = True
+            MessageBox.Show(ex.Message, Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -61,6 +66,7 @@ Public Class dlgOutsourceTypes
         ' Changes are saved before DialogResult is set, because setting it closes a modal dialog
         ' and the caller then gets the chosen category.
         Me.SaveAll()
+        If SaveFailed Then Return
 
         Me.DialogResult = System.Windows.Forms.DialogResult.OK
     End Sub
