@@ -16,7 +16,7 @@ Public Class dlgProgress
 
     Public Property LabelPosition() As HorzAlignment
         Get
-            Return Me.lblMessage.Appearance.HAlignment
+            Return Me.lblMessage.Appearance.TextOptions.HAlignment
         End Get
         Set(ByVal value As HorzAlignment)
             Me.lblMessage.Appearance.TextOptions.HAlignment = value

@@ -71,14 +71,6 @@ Namespace DevExpress.Utils
         Public Property Image As Image
         Public Property BorderColor As Color
         Public Shared ReadOnly Property DefaultFont As Font = Control.DefaultFont
-        Public Property HAlignment As HorzAlignment
-            Get
-                Return TextOptions.HAlignment
-            End Get
-            Set(ByVal value As HorzAlignment)
-                TextOptions.HAlignment = value
-            End Set
-        End Property
         Public Property BackColor As Color
             Get
                 Return fBack
