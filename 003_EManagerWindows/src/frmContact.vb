@@ -205,6 +205,7 @@ Public Class frmContact
         ' Cancel leaves any typed text unchanged.
         txtOutsourceType.Text = .OutSourceType
       End If
+      .Dispose()
     End With
 
   End Sub
