@@ -207,6 +207,11 @@ Public Class ContactContentTests
                   Click(Editor, "itmSave")
                   Dim Read As New ResellercontentEntity(Content.Id)
                   Assert.Equal({"Bob", "Health", "Diet"}, {Read.Sellername, Read.Category, Read.Niche})
+                  ' A price past the column's range fails the save, and the user is told so.
+                  Box(Editor, "txtPurchasePrice").Text = "250000"
+                  Answers.Enqueue(Sub(f) Press(f, "OK"))
+                  Click(Editor, "itmSave")
+                  Assert.Equal("Save Failed", Seen.Last())
 
                   Answers.Enqueue(Sub(f) Press(f, "Yes"))
                   Click(Editor, "itmDelete")

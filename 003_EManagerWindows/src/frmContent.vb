@@ -65,7 +65,7 @@ Public Class frmContent
             ' together with the content record.
             Content.Save(True)
         Catch ex As Exception
-
+            DevExpress.XtraEditors.XtraMessageBox.Show(ex.ToString, "Save Failed")
         End Try
     End Sub
     Private Sub itmClose_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmClose.ItemClick
@@ -136,6 +136,7 @@ Public Class frmContent
 
                 End Try
         End If
+        objdlgRights.Dispose()
     End Sub
 
     Private Sub itmSave_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmSave.ItemClick
