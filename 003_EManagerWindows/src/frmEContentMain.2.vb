@@ -418,6 +418,7 @@ Partial Public Class frmEContentMain
         Dim dlg As New dlgProjectList
         ' Shown modally, so the main window waits until the project list closes.
         dlg.ShowDialog()
+        dlg.Dispose()
     End Sub
 
     Private Sub itmNewEbookDrop_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmNewEbookDrop.ItemClick
@@ -520,7 +521,9 @@ Partial Public Class frmEContentMain
     ''' </summary>
     Private Function GetSkinImage(ByVal button As DevExpress.XtraEditors.SimpleButton, ByVal width As Integer, ByVal height As Integer, ByVal indent As Integer) As System.Drawing.Bitmap
         Dim bmp As New System.Drawing.Bitmap(width, height)
-        Dim e As New DevExpress.Utils.Drawing.StyleObjectInfoArgs(New DevExpress.Utils.Drawing.GraphicsCache(System.Drawing.Graphics.FromImage(bmp)))
+        Dim g As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(bmp)
+        Dim cache As New DevExpress.Utils.Drawing.GraphicsCache(g)
+        Dim e As New DevExpress.Utils.Drawing.StyleObjectInfoArgs(cache)
         e.Bounds = New System.Drawing.Rectangle(0, 0, width, height)
         button.LookAndFeel.Painter.GroupPanel.DrawObject(e)
         button.LookAndFeel.Painter.Border.DrawObject(e)
@@ -528,6 +531,8 @@ Partial Public Class frmEContentMain
         ' negative size.
         e.Bounds = New System.Drawing.Rectangle(indent, indent, width - indent * 2, height - indent * 2)
         button.LookAndFeel.Painter.Button.DrawObject(e)
+        cache.Dispose()
+        g.Dispose()
 
         Return bmp
     End Function
@@ -546,12 +551,14 @@ Partial Public Class frmEContentMain
         e.PopupGallery.AllowFilter = False
         e.PopupGallery.ShowItemText = True
         e.PopupGallery.ShowGroupCaption = True
-        ' Hover images are turned off here, so for group 0 the large hover picture is copied into
+        ' Hover images are turned off here, so for every group the large hover picture is copied into
         ' Image instead.
         e.PopupGallery.AllowHoverImages = False
         Dim item As DevExpress.XtraBars.Ribbon.GalleryItem
-        For Each item In e.PopupGallery.Groups(0).Items
-            item.Image = item.HoverImage
+        For Each group As DevExpress.XtraBars.Ribbon.GalleryItemGroup In e.PopupGallery.Groups
+            For Each item In group.Items
+                item.Image = item.HoverImage
+            Next
         Next
         e.PopupGallery.ColumnCount = 2
         ' This matches the 70x36 hover images made in InitSkinGallery.
