@@ -76,6 +76,13 @@ Public Class EWriterMainTests
                   Assert.Empty(Rows(Of Object)(List))
                   Assert.Equal(0, DocumentEntity.GetEbooks().Count)
                   Assert.False(File.Exists(BookFile))
+
+                  ' The New button's arrow opens its menu, whose New from Template opens an editor.
+                  All(Main).OfType(Of Button)().Single(Function(b) b.Visible AndAlso b.Text = "▾").PerformClick()
+                  Dim Shown As IEnumerable = GetType(DevExpress.XtraBars.BarItem).GetField("shown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(Member(Main, "itmNewEbookTemp"))
+                  Shown.OfType(Of ToolStripItem)().Single(Function(t) t.Visible).PerformClick()
+                  Pump()
+                  Assert.Single(Application.OpenForms.OfType(Of frmDocument)())
               End Sub)
     End Sub
 

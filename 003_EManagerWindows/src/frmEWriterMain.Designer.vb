@@ -138,6 +138,7 @@ Partial Class frmEWriterMain
         '
         'itmNewEbookDrop
         '
+        Me.itmNewEbookDrop.ButtonStyle = DevExpress.XtraBars.BarButtonStyle.DropDown
         Me.itmNewEbookDrop.Caption = "New"
         Me.itmNewEbookDrop.DropDownControl = Me.pmNewEbook
         Me.itmNewEbookDrop.Glyph = My.Resources.Resources.New16
@@ -192,6 +193,7 @@ Partial Class frmEWriterMain
         '
         'itmNewArticleDrop
         '
+        Me.itmNewArticleDrop.ButtonStyle = DevExpress.XtraBars.BarButtonStyle.DropDown
         Me.itmNewArticleDrop.Caption = "New"
         Me.itmNewArticleDrop.DropDownControl = Me.pmArticle
         Me.itmNewArticleDrop.Glyph = My.Resources.Resources.New16
