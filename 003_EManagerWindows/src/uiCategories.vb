@@ -65,7 +65,7 @@ Public Class uiCategories
 
 
         Catch ex As Exception
-
+            XtraMessageBox.Show(ex.ToString, "Save Error")
 
         End Try
 
