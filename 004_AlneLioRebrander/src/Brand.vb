@@ -95,8 +95,8 @@ Public NotInheritable Class Brand
 
     Public Sub AddPictureBarItem(ByVal item As BarEditItem)
         Dim objBanners As New Banner
-        objBanners.SoftwareBanners = Software.Banner
         objBanners.PictureBarItem = item
+        objBanners.SoftwareBanners = Software.Banner
     End Sub
 
 #Region "GetSoftware Properties"
