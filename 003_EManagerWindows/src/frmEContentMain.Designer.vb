@@ -156,6 +156,7 @@ Partial Class frmEContentMain
         '
         'itmNewEbookDrop
         '
+        Me.itmNewEbookDrop.ButtonStyle = DevExpress.XtraBars.BarButtonStyle.DropDown
         Me.itmNewEbookDrop.Caption = "New"
         Me.itmNewEbookDrop.DropDownControl = Me.pmNewEbook
         Me.itmNewEbookDrop.Glyph = My.Resources.Resources.New16
@@ -210,6 +211,7 @@ Partial Class frmEContentMain
         '
         'itmNewArticleDrop
         '
+        Me.itmNewArticleDrop.ButtonStyle = DevExpress.XtraBars.BarButtonStyle.DropDown
         Me.itmNewArticleDrop.Caption = "New"
         Me.itmNewArticleDrop.DropDownControl = Me.pmArticle
         Me.itmNewArticleDrop.Glyph = My.Resources.Resources.New16
