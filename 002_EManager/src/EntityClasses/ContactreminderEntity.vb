@@ -572,9 +572,11 @@ Namespace EntityClasses
 		Private Sub SetupSyncContact(relatedEntity As IEntity)
 			' The previous contact is unhooked and its foreign key reset before the new reference
 			' is stored. Handlers therefore never stay on two contacts at once.
-			DesetupSyncContact(True, True)
-			_contact = DirectCast(relatedEntity, ContactEntity)
-			PerformSetupSyncRelatedEntity( _contact, New PropertyChangedEventHandler(AddressOf OnContactPropertyChanged), "Contact", Relations.ContactEntityUsingContactid, True, _alreadyFetchedContact, New String() { } )
+			If Not _contact Is relatedEntity Then
+				DesetupSyncContact(True, True)
+				_contact = DirectCast(relatedEntity, ContactEntity)
+				PerformSetupSyncRelatedEntity( _contact, New PropertyChangedEventHandler(AddressOf OnContactPropertyChanged), "Contact", Relations.ContactEntityUsingContactid, True, _alreadyFetchedContact, New String() { } )
+			End If
 		End Sub
 
 		
@@ -601,9 +603,11 @@ Namespace EntityClasses
 		Private Sub SetupSyncReminder(relatedEntity As IEntity)
 			' The previous reminder is unhooked and its foreign key reset before the new reference
 			' is stored.
-			DesetupSyncReminder(True, True)
-			_reminder = DirectCast(relatedEntity, ReminderEntity)
-			PerformSetupSyncRelatedEntity( _reminder, New PropertyChangedEventHandler(AddressOf OnReminderPropertyChanged), "Reminder", Relations.ReminderEntityUsingReminderid, True, _alreadyFetchedReminder, New String() { } )
+			If Not _reminder Is relatedEntity Then
+				DesetupSyncReminder(True, True)
+				_reminder = DirectCast(relatedEntity, ReminderEntity)
+				PerformSetupSyncRelatedEntity( _reminder, New PropertyChangedEventHandler(AddressOf OnReminderPropertyChanged), "Reminder", Relations.ReminderEntityUsingReminderid, True, _alreadyFetchedReminder, New String() { } )
+			End If
 		End Sub
 
 		

@@ -206,9 +206,11 @@ Namespace EntityClasses
 
 		''' <summary>Synchronizes this Documentuse with the related Document.</summary>
 		Private Sub SetupSyncDocument(relatedEntity As IEntity)
-			DesetupSyncDocument(True, True)
-			_document = CType(relatedEntity, DocumentEntity)
-			PerformSetupSyncRelatedEntity(_document, New PropertyChangedEventHandler(AddressOf OnRelatedPropertyChanged), "Document", Relations.DocumentEntityUsingContentid, True, _alreadyFetchedDocument, New String() {})
+			If Not _document Is relatedEntity Then
+				DesetupSyncDocument(True, True)
+				_document = CType(relatedEntity, DocumentEntity)
+				PerformSetupSyncRelatedEntity(_document, New PropertyChangedEventHandler(AddressOf OnRelatedPropertyChanged), "Document", Relations.DocumentEntityUsingContentid, True, _alreadyFetchedDocument, New String() {})
+			End If
 		End Sub
 
 		''' <summary>Desynchronizes this Documentuse and the related Contentuse.</summary>
@@ -219,9 +221,11 @@ Namespace EntityClasses
 
 		''' <summary>Synchronizes this Documentuse with the related Contentuse.</summary>
 		Private Sub SetupSyncContentuse(relatedEntity As IEntity)
-			DesetupSyncContentuse(True, True)
-			_contentuse = CType(relatedEntity, ContentuseEntity)
-			PerformSetupSyncRelatedEntity(_contentuse, New PropertyChangedEventHandler(AddressOf OnRelatedPropertyChanged), "Contentuse", Relations.ContentuseEntityUsingDocumentright, True, _alreadyFetchedContentuse, New String() {})
+			If Not _contentuse Is relatedEntity Then
+				DesetupSyncContentuse(True, True)
+				_contentuse = CType(relatedEntity, ContentuseEntity)
+				PerformSetupSyncRelatedEntity(_contentuse, New PropertyChangedEventHandler(AddressOf OnRelatedPropertyChanged), "Contentuse", Relations.ContentuseEntityUsingDocumentright, True, _alreadyFetchedContentuse, New String() {})
+			End If
 		End Sub
 
 		''' <summary>No field of this entity follows a property of a related entity.</summary>

@@ -688,9 +688,11 @@ Namespace EntityClasses
 			' Any previous contact is detached first, which resets Outsourceid, before the new one
 			' is attached. "Companyname" is passed so that changes to that property are forwarded
 			' by OnContactPropertyChanged.
-			DesetupSyncContact(True, True)
-			Me._contact = CType(relatedEntity, ContactEntity)
-			Me.PerformSetupSyncRelatedEntity(_contact, New PropertyChangedEventHandler(AddressOf OnContactPropertyChanged), "Contact", Relations.ContactEntityUsingOutsourceid, True, _alreadyFetchedContact, New String() {"Companyname"})
+			If Not Me._contact Is relatedEntity Then
+				DesetupSyncContact(True, True)
+				Me._contact = CType(relatedEntity, ContactEntity)
+				Me.PerformSetupSyncRelatedEntity(_contact, New PropertyChangedEventHandler(AddressOf OnContactPropertyChanged), "Contact", Relations.ContactEntityUsingOutsourceid, True, _alreadyFetchedContact, New String() {"Companyname"})
+			End If
 		End Sub
 
 		''' <summary>Handles property changed events of related entity and cascades the events to this entities listeners.</summary>
@@ -716,9 +718,11 @@ Namespace EntityClasses
 		Private Sub SetupSyncProjects(ByVal relatedEntity As IEntity)
 			' This follows the same order as SetupSyncContact: detach the old project and reset
 			' Projectid, then attach the new one and forward "Projectname" changes.
-			DesetupSyncProjects(True, True)
-			Me._projects = CType(relatedEntity, ProjectsEntity)
-			Me.PerformSetupSyncRelatedEntity(_projects, New PropertyChangedEventHandler(AddressOf OnProjectsPropertyChanged), "Projects", Relations.ProjectsEntityUsingProjectid, True, _alreadyFetchedProjects, New String() {"Projectname"})
+			If Not Me._projects Is relatedEntity Then
+				DesetupSyncProjects(True, True)
+				Me._projects = CType(relatedEntity, ProjectsEntity)
+				Me.PerformSetupSyncRelatedEntity(_projects, New PropertyChangedEventHandler(AddressOf OnProjectsPropertyChanged), "Projects", Relations.ProjectsEntityUsingProjectid, True, _alreadyFetchedProjects, New String() {"Projectname"})
+			End If
 		End Sub
 
 		''' <summary>Handles property changed events of related entity and cascades the events to this entities listeners.</summary>

@@ -471,9 +471,11 @@ Namespace EntityClasses
         Private Sub SetupSyncCustomer(ByVal relatedEntity As IEntity2)
             ' Any previous customer is unlinked first, with a signal and an FK reset, so the
             ' entity never holds two sync setups for the same navigator.
-            Me.DesetupSyncCustomer(True, True)
-            _customer = CType(relatedEntity, CustomerEntity)
-            MyBase.PerformSetupSyncRelatedEntity(_customer, New PropertyChangedEventHandler(AddressOf OnCustomerPropertyChanged), "Customer", CustomerEntity.Relations.CustomerEntityUsingEmail, True, New String() {})
+            If Not Me._customer Is relatedEntity Then
+                Me.DesetupSyncCustomer(True, True)
+                _customer = CType(relatedEntity, CustomerEntity)
+                MyBase.PerformSetupSyncRelatedEntity(_customer, New PropertyChangedEventHandler(AddressOf OnCustomerPropertyChanged), "Customer", CustomerEntity.Relations.CustomerEntityUsingEmail, True, New String() {})
+            End If
         End Sub
 
         ''' <summary> Handles property changed events of related entity. </summary>

@@ -438,10 +438,12 @@ Namespace EntityClasses
 		Private Sub SetupSyncCustomer( relatedEntity As IEntity2)
 			' The previous customer is released, signalled and the Email FK reset before the new
 			' one is taken.
-			DesetupSyncCustomer(True, True)
-			_customer = DirectCast(relatedEntity, CustomerEntity)
-			' The empty name list means no customer fields are copied into this entity.
-			Me.PerformSetupSyncRelatedEntity( _customer, New System.ComponentModel.PropertyChangedEventHandler( AddressOf OnCustomerPropertyChanged ), "Customer", Me.Relations.CustomerEntityUsingEmail, True, New String() { } )
+			If Not _customer Is relatedEntity Then
+				DesetupSyncCustomer(True, True)
+				_customer = DirectCast(relatedEntity, CustomerEntity)
+				' The empty name list means no customer fields are copied into this entity.
+				Me.PerformSetupSyncRelatedEntity( _customer, New System.ComponentModel.PropertyChangedEventHandler( AddressOf OnCustomerPropertyChanged ), "Customer", Me.Relations.CustomerEntityUsingEmail, True, New String() { } )
+			End If
 		End Sub
 
 
