@@ -765,6 +765,7 @@ Public Class frmDocument
                 Me.Doc.Enablecopy = pdfOptions.EnableCopy
                 Me.Save()
             End If
+            pdfOptions.Dispose()
         Catch ex As Exception
             XtraMessageBox.Show(ex.Message, "Save Error")
         End Try
@@ -781,6 +782,7 @@ Public Class frmDocument
     Private Sub itmStatistics_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmStatistics.ItemClick
         With New dlgStatistics(TextControl)
             .ShowDialog()
+            .Dispose()
         End With
     End Sub
 
@@ -1020,6 +1022,7 @@ Public Class frmDocument
             Dim dlg As New dlgHeaderSettings
             dlg.tx = TextControl
             dlg.ShowDialog()
+            dlg.Dispose()
 
 
         Catch ex As Exception
@@ -1111,6 +1114,7 @@ Public Class frmDocument
         Dim dlg As New dlgInsertTable
         dlg.tx = TextControl
         dlg.ShowDialog()
+        dlg.Dispose()
 
     End Sub
 
