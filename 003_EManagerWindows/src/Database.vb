@@ -166,10 +166,11 @@ Public Class Database
 
         Try
             Dim ass As Assembly = Assembly.GetExecutingAssembly()
-            Dim sr As TextReader = New StreamReader(ass.GetManifestResourceStream("EManager.Windows.UpdateDatabase.sql"))
+            Using sr As TextReader = New StreamReader(ass.GetManifestResourceStream("EManager.Windows.UpdateDatabase.sql"))
 
-            'Create the structure
-            If RunScript(sr) = False Then Throw New Exception("Tables were not updated successfully.")
+                'Create the structure
+                If RunScript(sr) = False Then Throw New Exception("Tables were not updated successfully.")
+            End Using
 
             'Set the version number
             Dim Info As New EntityClasses.AppinfoEntity("Version")
