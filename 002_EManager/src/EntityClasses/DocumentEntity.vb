@@ -952,7 +952,7 @@ Namespace EntityClasses
 			Get
 				' Together with LLBLGenProIsSubType returning False, this marks DocumentEntity as
 				' the root of a target-per-entity hierarchy.
-				Return CType(SD.LLBLGen.Pro.ORMSupportClasses.InheritanceHierarchyType.TargetPerEntityHierarchy, SD.LLBLGen.Pro.ORMSupportClasses.InheritanceHierarchyType)
+				Return SD.LLBLGen.Pro.ORMSupportClasses.InheritanceHierarchyType.TargetPerEntityHierarchy
 			End Get
 		End Property
 

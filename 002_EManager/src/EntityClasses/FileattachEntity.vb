@@ -831,7 +831,7 @@ Namespace EntityClasses
         Protected Overrides ReadOnly Property LLBLGenProIsInHierarchyOfType() As SD.LLBLGen.Pro.ORMSupportClasses.InheritanceHierarchyType
             get
                 ' This entity is not part of an inheritance hierarchy.
-                Return CType(SD.LLBLGen.Pro.ORMSupportClasses.InheritanceHierarchyType.None,SD.LLBLGen.Pro.ORMSupportClasses.InheritanceHierarchyType)
+                Return SD.LLBLGen.Pro.ORMSupportClasses.InheritanceHierarchyType.None
             End Get
         end property
 
