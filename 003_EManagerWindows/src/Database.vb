@@ -132,7 +132,7 @@ Public Class Database
             Info.PropertyField = "Version"
             ' The stored value must parse as a Version, because CheckVersion builds a Version from
             ' the value it reads.
-            Info.Propertyvalue = Application.ProductVersion.ToString
+            Info.Propertyvalue = Application.ProductVersion
             Info.Save()
             Info = Nothing
             Return True
@@ -174,7 +174,7 @@ Public Class Database
 
             'Set the version number
             Dim Info As New EntityClasses.AppinfoEntity("Version")
-            Info.Propertyvalue = Application.ProductVersion.ToString
+            Info.Propertyvalue = Application.ProductVersion
             Info.Save()
             Info = Nothing
             Return True
@@ -212,7 +212,7 @@ Public Class Database
         'Checks the host database to determine the database version
         ' ProductVersion is the informational version, which may carry a "-" or "+" suffix that
         ' Version can't read: only the numbers before it are compared.
-        Dim programVersion As New Version(Application.ProductVersion.ToString.Split("-"c, "+"c)(0))
+        Dim programVersion As New Version(Application.ProductVersion.Split("-"c, "+"c)(0))
 
         Try
 
