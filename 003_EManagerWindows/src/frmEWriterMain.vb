@@ -272,12 +272,10 @@ Public Class frmEWriterMain
 
     Private Sub itmNewEbookTemp_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmNewEbookTemp.ItemClick
         Dim Document As New EbookEntity
-        Dim Template As New TemplateEntity
         Dim Form As New frmDocument(Document)
         Form.SetDelete(AddressOf Me.DeleteEbook)
         Form.SetSave(AddressOf Me.SaveEbook)
         Form.Show()
-        Template = Nothing
     End Sub
 
     Private Sub itmNewReminder_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmNewReminder.ItemClick
