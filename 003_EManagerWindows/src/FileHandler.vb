@@ -109,10 +109,10 @@ Public Class FileHandler
         Pdf = New PdfDocument
         NewPage()
         Dim width As Double = Gfx.PageSize.Width - 2 * Margin
-        Dim chunks() As String = PlainText(tx).Split(ChrW(12))
+        Dim chunks() As String = PlainText(tx).Split(ControlChars.FormFeed)
         For c As Integer = 0 To chunks.Length - 1
             If c > 0 Then NewPage()
-            For Each para As String In chunks(c).Split(ChrW(10))
+            For Each para As String In chunks(c).Split(ControlChars.Lf)
                 Dim line As String = ""
                 For Each word As String In para.Split(" "c)
                     If line <> "" AndAlso Gfx.MeasureString(line & " " & word, font).Width > width Then

@@ -5,9 +5,9 @@ Public Class dlgStatistics
 
     Public Sub New(ByVal tx As TXTextControl.TextControl)
         InitializeComponent()
-        Dim text As String = FileHandler.PlainText(tx).Replace(ChrW(12), vbLf)
-        Dim paragraphs() As String = text.Split(New Char() {ChrW(10)}, StringSplitOptions.RemoveEmptyEntries)
-        Dim words() As String = text.Split(New Char() {" "c, ChrW(9), ChrW(10)}, StringSplitOptions.RemoveEmptyEntries)
+        Dim text As String = FileHandler.PlainText(tx).Replace(ControlChars.FormFeed, vbLf)
+        Dim paragraphs() As String = text.Split(New Char() {ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+        Dim words() As String = text.Split(New Char() {" "c, ControlChars.Tab, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
         lblCounts.Text = String.Join(vbLf, New String() { _
             "Pages: " & tx.Pages, _
             "Words: " & words.Length, _

@@ -705,8 +705,8 @@ Public Class frmDocument
     End Sub
 
     Private Sub itmInsertPage_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmInsertPage.ItemClick
-        ' Inserts character 12 (form feed) at the selection to start a new page.
-        TextControl.Selection.Text = ChrW(12)
+        ' Inserts a form feed at the selection to start a new page.
+        TextControl.Selection.Text = ControlChars.FormFeed
     End Sub
 
     Private Sub itmDocViewNormal_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles itmDocViewNormal.ItemClick
