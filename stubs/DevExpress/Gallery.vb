@@ -337,6 +337,12 @@ Namespace DevExpress.XtraBars
                                        dd.Items.Clear()
                                        Popups.Host(dd, GalleryView.ForPopup(popup, Me))
                                    End Sub
+            ' A closed popup is disposed once the click that closed it is handled; left to the finalizer, Mono's X11 code fails at exit.
+            AddHandler dd.Closed, Sub() v.BeginInvoke(New MethodInvoker(Sub()
+                                                                            For Each old As ToolStripItem In dd.Items.Cast(Of ToolStripItem)().ToList()
+                                                                                old.Dispose()
+                                                                            Next
+                                                                        End Sub))
             more.DropDown = dd
             Return {Popups.Host(v), more}
         End Function
