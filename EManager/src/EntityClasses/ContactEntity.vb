@@ -561,7 +561,7 @@ Namespace EntityClasses
 				' Filtering on this contact's Id keeps only projects linked to it through
 				' Projectoutsource. An unsaved contact's Id still has a value, so the query runs;
 				' it returns only rows already stored for that Id.
-				filter.Add(New FieldCompareValuePredicate(ContactFields.Id, ComparisonOperator.Equal, Me.Id))
+				filter.Add(New FieldCompareValuePredicate(ContactFields.Id, ComparisonOperator.Equal, Me.Id, "__ContactEntity__"))
 				_projectsCollectionViaProjectoutsource.SuppressClearInGetMulti = Not forceFetch
 				If Not entityFactoryToUse Is Nothing Then
 					_projectsCollectionViaProjectoutsource.EntityFactoryToUse = entityFactoryToUse
@@ -597,7 +597,7 @@ Namespace EntityClasses
 				' alias "Contactreminder_" ties the two joins together.
 				relationsToUse.Add(Relations.ContactreminderEntityUsingContactid, "__ContactEntity__", "Contactreminder_", JoinHint.None)
 				relationsToUse.Add(ContactreminderEntity.Relations.ReminderEntityUsingReminderid, "Contactreminder_", String.Empty, JoinHint.None)
-				filter.Add(New FieldCompareValuePredicate(ContactFields.Id, ComparisonOperator.Equal, Me.Id))
+				filter.Add(New FieldCompareValuePredicate(ContactFields.Id, ComparisonOperator.Equal, Me.Id, "__ContactEntity__"))
 				_reminderCollectionViaContactreminder.SuppressClearInGetMulti = Not forceFetch
 				If Not entityFactoryToUse Is Nothing Then
 					_reminderCollectionViaContactreminder.EntityFactoryToUse = entityFactoryToUse
