@@ -213,6 +213,22 @@ Public Class DocumentEditorTests
     End Sub
 
     <Fact>
+    Public Sub SpellCheckChangeAllReplacesEveryCopyEvenWhenTheNewWordStillMatches()
+        RunUi(Sub()
+                  Dim Window As frmDocument = Open(New EbookEntity)
+                  Editor(Window).Text = "london is far, london is big"
+                  ' A capitalisation fix: the replacement is found again by the case-blind search.
+                  Answers.Enqueue(Sub(f)
+                                      All(f).OfType(Of TextBox)().First().Text = "London"
+                                      Press(f, "Change All")
+                                  End Sub)
+                  Answers.Enqueue(Sub(f) Press(f, "OK"))
+                  Click(Window, "itmSpellCheck")
+                  Assert.Equal("London is far, London is big", Editor(Window).Text.TrimEnd(ChrW(10)))
+              End Sub)
+    End Sub
+
+    <Fact>
     Public Sub UndoAndRedoStepThroughEditsAndFormatting()
         RunUi(Sub()
                   Dim Window As frmDocument = Open(New EbookEntity)

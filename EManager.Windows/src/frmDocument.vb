@@ -1222,7 +1222,7 @@ Public Class frmDocument
             SearchPos = TextControl.Find(SpellCheck.CheckWord, SearchStart, TXTextControl.FindOptions.NoMessageBox)
             While SearchPos <> -1
                 TextControl.Selection.Text = SpellCheck.DialogChangedWord
-                SearchStart += TextControl.Selection.Length
+                SearchStart = SearchPos + SpellCheck.DialogChangedWord.Length
                 SearchPos = TextControl.Find(SpellCheck.CheckWord, SearchStart, TXTextControl.FindOptions.NoMessageBox)
             End While
             ChangeAllFlag = False
