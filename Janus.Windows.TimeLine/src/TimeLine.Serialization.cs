@@ -432,6 +432,9 @@ namespace Janus.Windows.TimeLine
 		
 			if( ( mode & PersistenceMode.OtherProperties ) != 0 )
 				this.SerializeOtherProperties( writer );          
+
+			if( ( mode & PersistenceMode.DropDownCalendar ) != 0 )
+				this.SerializeDropDownCalendar( writer );
 		}
 		#endregion
 
