@@ -582,7 +582,7 @@ namespace Janus.Windows.TimeLine
 					}
 				}
 			}
-			if (addSkippingLastLevel)
+			if (addSkippingLastLevel && addedRows > 0)
 			{
 				Janus.Windows.TimeLine.Internal.Row visibleRow = this.abs.RowAt(skippedLastLevels);
 				int width = this.RowHeaderWidth;
@@ -800,7 +800,7 @@ namespace Janus.Windows.TimeLine
 			{
 				this.VScroll(0, 0, (this.ClientRectangle.Height - this.auxTotalHeight) / (this.RowHeight - 1), 0);
 			}
-			if ((this.ClientRectangle.Height - this.auxTotalHeight) / (this.RowHeight - 1) >= this.aap.Count)
+			if ((this.ClientRectangle.Height - this.auxTotalHeight) / (this.RowHeight - 1) >= (this.aap != null ? this.aap.Count : 0))
 			{
 				if (this.HVScroll)
 				{
@@ -884,7 +884,7 @@ namespace Janus.Windows.TimeLine
 				int yearDays = System.DateTime.DaysInMonth(this.FirstDate.Year, this.FirstDate.Month);
 				if (firstRealDate.Month != this.yg.Month || firstRealDate.Year != this.yg.Year)
 				{
-					this.abr -= (float)((this.yg.Year - firstRealDate.Year) * 12) * (float)this.yh / (float)((int)this.BottomTier.Interval);
+					this.abr -= (float)((this.yg.Year - firstRealDate.Year) * 12) * (float)this.yh / this.aed.Count;
 					this.abr -= (float)(this.yg.Month - firstRealDate.Month) * (float)this.yh / this.aed.Count;
 				}
 				this.abr -= (this.yg.Day - 1) * ((float)this.yh / (float)yearDays) / this.BottomTier.Count;
