@@ -1234,7 +1234,7 @@ namespace Janus.Windows.TimeLine
 					{
 						textBounds.Width -= left - textBounds.Left;
 						textBounds.X = left;
-						text = "ttt" + text;
+						text = Strings.GetString("ttt") + text;
 					}
 					if (textBounds.Width > 0)
 					{
