@@ -429,7 +429,7 @@ namespace Janus.Windows.TimeLine
 					{
 						throw new InvalidOperationException("FilterCondition.TimeLine does not match TimeLine.StoredFilters");
 					}
-					if (!value.FilterCondition.a(this))
+					if (value.FilterCondition != null && !value.FilterCondition.a(this))
 					{
 						throw new InvalidOperationException("TimeLine.FilterCondition.TimeLine does not match");
 					}
