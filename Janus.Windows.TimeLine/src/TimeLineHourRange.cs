@@ -120,6 +120,8 @@ namespace Janus.Windows.TimeLine
          }
          copy.key = this.key;
          copy.startTime = this.startTime;
+         copy.isWorkingTime = this.isWorkingTime;
+         copy.tag = this.tag;
          return copy;
       }
 
